@@ -213,4 +213,27 @@ Partial Public Class LedDisplay
 
     End Sub
 
+    ''' <summary>
+    ''' Draws one digit in the DigW x DigH cell at logical (x, y): each lit segment a-g is filled in
+    ''' LedColor, and the decimal point sits at the cell's lower right.
+    ''' </summary>
+    Private Sub DrawOneDisplay(ByVal x As Double, ByVal y As Double, ByVal seg As SevenSegment)
+        Dim t As Single = CSng(DigW / 6)
+        Dim w As Single = CSng(DigW) - 1.5F * t
+        Dim h As Single = CSng(DigH)
+        Dim l As Single = CSng(x)
+        Dim tp As Single = CSng(y)
+        Dim mid As Single = tp + (h - t) / 2
+        Dim br As New SolidBrush(LedColor)
+        If seg.a Then MyGraphic.FillRectangle(br, l + t, tp, w - 2 * t, t)
+        If seg.b Then MyGraphic.FillRectangle(br, l + w - t, tp + t, t, mid - tp - t)
+        If seg.c Then MyGraphic.FillRectangle(br, l + w - t, mid + t, t, tp + h - 2 * t - mid)
+        If seg.d Then MyGraphic.FillRectangle(br, l + t, tp + h - t, w - 2 * t, t)
+        If seg.e Then MyGraphic.FillRectangle(br, l, mid + t, t, tp + h - 2 * t - mid)
+        If seg.f Then MyGraphic.FillRectangle(br, l, tp + t, t, mid - tp - t)
+        If seg.g Then MyGraphic.FillRectangle(br, l + t, mid, w - 2 * t, t)
+        If seg.dot Then MyGraphic.FillEllipse(br, l + w + t / 4, tp + h - t, t, t)
+        br.Dispose()
+    End Sub
+
     End Class

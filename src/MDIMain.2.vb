@@ -45,6 +45,7 @@ Partial Public Class MDIMain
                 LogCurrentReading.Clear()
                 LogLastReading.Clear()
                 frmGrid.DataGridView1.Rows.Clear()
+                frmGrid.DataGridView1.CurrentCell = Nothing
                 frmGrid.DataGridView1.Columns.Clear()
                 ClearMonitor(True)
                 frmMonitor.DisplayAllOnOff(True)

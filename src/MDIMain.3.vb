@@ -416,10 +416,7 @@ Partial Public Class MDIMain
         ' the UI thread.
         CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
-        SetComparative.CheckForIllegalCrossThreadCalls = False
         Form.CheckForIllegalCrossThreadCalls = False
-        SpotFreq.CheckForIllegalCrossThreadCalls = False
-        Spot.CheckForIllegalCrossThreadCalls = False
         Dim sTime As Long
         Dim delta As Long
         Dim sAutoTime As Long

@@ -18,23 +18,6 @@ Imports System.Data.SqlClient
 Partial Public Class MDIMain
     Inherits System.Windows.Forms.Form
 
-    Private FormatStyleMonitorAVG As String
-
-    Private TIndex As Long        'Index
-    Private DPIndex As Long
-    Private GRIndex As Long        'Index of Grid
-
-    Private RdgCount As Long
-    Private DCount As Long
-    Private QCount As Long
-    Private ThetaCount As Long
-    Private ZCount As Long
-
-    Private DUT As DE5000
-    Private AddOneRecordDatetime As DateTime
-    Private LastRecordTimer As Long
-
-    Private Z_Max_str, Z_Min_str, Z_Avg_str As String
 
 
     Public Function AddOneRecord_RelMode(Optional ByVal AutoScroll As Boolean = True) As Boolean

@@ -78,9 +78,9 @@ Partial Public Class MDIMain
             optFieldTime = My.Settings("FieldTime")
             optFieldMode = My.Settings("FieldMode")
             optFieldFreq = My.Settings("FieldFreq")
-            ' The key is spelled "Fieldreading" here and in SaveMySetting, and both must stay
-            ' identical.
-            optFieldReading = My.Settings("Fieldreading")
+            ' Each key is spelled letter for letter as its MySettings property ("FieldReading"),
+            ' here and in SaveMySetting.
+            optFieldReading = My.Settings("FieldReading")
             optFieldUnit = My.Settings("FieldUnit")
             optFieldTheta = My.Settings("FieldTheta")
             optFieldQ = My.Settings("FieldQ")
@@ -89,7 +89,7 @@ Partial Public Class MDIMain
             optFieldUSL = My.Settings("FieldUSL")
             optFieldLSL = My.Settings("FieldLSL")
             optFieldTol = My.Settings("FieldTol")
-            optFieldNgPass = My.Settings("FieldNgPass")
+            optFieldNgPass = My.Settings("FieldNGPass")
             optFieldRefValue = My.Settings("FieldRefValue")
             optFieldPercent = My.Settings("FieldPercent")
         Catch e As Exception
@@ -143,7 +143,7 @@ Partial Public Class MDIMain
             My.Settings("FieldTime") = optFieldTime
             My.Settings("FieldMode") = optFieldMode
             My.Settings("FieldFreq") = optFieldFreq
-            My.Settings("Fieldreading") = optFieldReading
+            My.Settings("FieldReading") = optFieldReading
             My.Settings("FieldUnit") = optFieldUnit
             My.Settings("FieldTheta") = optFieldTheta
             My.Settings("FieldQ") = optFieldQ
@@ -152,7 +152,7 @@ Partial Public Class MDIMain
             My.Settings("FieldUSL") = optFieldUSL
             My.Settings("FieldLSL") = optFieldLSL
             My.Settings("FieldTol") = optFieldTol
-            My.Settings("FieldNgPass") = optFieldNgPass
+            My.Settings("FieldNGPass") = optFieldNgPass
             My.Settings("FieldRefValue") = optFieldRefValue
             My.Settings("FieldPercent") = optFieldPercent
 

@@ -241,6 +241,8 @@ Partial Public Class MDIMain
         ' The tick handler is called directly with Nothing for both arguments, so it must not use
         ' sender or e.
         Timer1_Tick(Nothing, Nothing)
+        ' Mono lays the children out again when the window first shows, after Load placed them.
+        DefaultWindowsLocation()
     End Sub
 
     Private Sub ExportToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click

@@ -35,6 +35,9 @@ Public Class frmGrid
     Public Sub ShowGridHeader(Optional ByVal Mode As Integer = 0)
         Try
             GridHeaderMode = Mode
+            ' Mono adds no new row again after the columns are cleared while the current cell is
+            ' on it.
+            DataGridView1.CurrentCell = Nothing
             DataGridView1.Columns.Clear()
             ' Resize can leave the factor below 1. A rebuild never lays columns out narrower than
             ' their base widths.

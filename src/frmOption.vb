@@ -230,11 +230,11 @@ Public Class frmOption
             optFieldRefValue = chkRRef.Checked
             optFieldPercent = chkRPercent.Checked
             My.Settings("FieldIndex") = optFieldIndex
-            My.Settings("Fielddate") = optFieldDate
+            My.Settings("FieldDate") = optFieldDate
             My.Settings("FieldTime") = optFieldTime
             My.Settings("FieldMode") = optFieldMode
             My.Settings("FieldFreq") = optFieldFreq
-            My.Settings("Fieldreading") = optFieldReading
+            My.Settings("FieldReading") = optFieldReading
             My.Settings("FieldUnit") = optFieldUnit
             My.Settings("FieldTheta") = optFieldTheta
             My.Settings("FieldQ") = optFieldQ
@@ -243,7 +243,7 @@ Public Class frmOption
             My.Settings("FieldUSL") = optFieldUSL
             My.Settings("FieldLSL") = optFieldLSL
             My.Settings("FieldTol") = optFieldTol
-            My.Settings("FieldNgPass") = optFieldNgPass
+            My.Settings("FieldNGPass") = optFieldNgPass
             My.Settings("FieldRefValue") = optFieldRefValue
             My.Settings("FieldPercent") = optFieldPercent
 
