@@ -123,9 +123,9 @@ Public Class DE5000
         Try
             If IsOpen Then
 
-                Dim a As String
-                ' Drains any pending input before closing.
-                a = ReadExisting()
+                ' Drops any pending input before closing. (Mono's ReadExisting waits for a byte when
+                ' none is pending, which hangs on a port that sends nothing.)
+                DiscardInBuffer()
                 Close()
                 TIsConnected = False
             End If

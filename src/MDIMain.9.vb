@@ -188,6 +188,8 @@ Partial Public Class MDIMain
         LogZ_Max = AbsolutelyMin
         LogZ_Min = AbsolutelyMax
         LogZ_Sum = 0
+        ' The Max/Min/Avg table of the Monitor window too.
+        ClearMonitor(False)
 
         frmGrid.DataGridView1.Rows.Clear()
         TIndex = 0
