@@ -104,7 +104,8 @@ Public Class frmGraphic
     End Sub
 
     Private Sub frmGraphic_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If MyChart Is Nothing Then Exit Sub
+        ' A reopened window resizes in InitializeComponent, before Load sets ChartWidth.
+        If MyChart Is Nothing Or Not IsHandleCreated Then Exit Sub
         MyChart.Resize(ClientSize.Width, ClientSize.Height)
         RefreshMychart()
     End Sub

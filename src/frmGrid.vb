@@ -222,6 +222,11 @@ Public Class frmGrid
         DataGridView1.ColumnHeadersDefaultCellStyle.BackColor = optColorGridHBack
         DataGridView1.DefaultCellStyle.ForeColor = optColorGridCFore
         DataGridView1.DefaultCellStyle.BackColor = optColorGridCBack
+        ' Printing draws the headers in the columns' inherited style, which Mono does not take
+        ' from the grid.
+        For Each oColumn As DataGridViewColumn In DataGridView1.Columns
+            oColumn.DefaultCellStyle = DataGridView1.DefaultCellStyle.Clone()
+        Next
     End Sub
 
     Private Sub frmGrid_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

@@ -19,16 +19,22 @@ Friend Class Ui
     ''' <summary>Other dialogs: returns True when it handled the form.</summary>
     Public OnDialog As Func(Of Form, Boolean)
 
-    Public Shared Sub Run(ByVal body As Action(Of Ui), Optional ByVal showMain As Boolean = True)
+    Public Shared Sub Run(ByVal body As Action(Of Ui), Optional ByVal showMain As Boolean = True, Optional ByVal keepSettings As Boolean = False)
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim t As New Thread(
             Sub()
                 Dim ui As New Ui
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler timer.Tick, Sub() ui.Answer()
+                Application.DoEvents()
                 timer.Start()
                 Try
-                    LCR.My.MySettings.Default.Reset()
+                    ' The settings' defaults, whatever an earlier start saved (Mono's Reset reloads that).
+                    If Not keepSettings Then
+                        For Each p As Configuration.SettingsProperty In LCR.My.MySettings.Default.Properties
+                            LCR.My.MySettings.Default(p.Name) = New Configuration.SettingsPropertyValue(p).PropertyValue
+                        Next
+                    End If
                     If showMain Then
                         LCR.DE5000PubFun.MyChart = Nothing
                         ui.Main = LCR.My.MyProject.Forms.MDIMain
@@ -53,7 +59,20 @@ Friend Class Ui
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
+    Private Answering As Boolean
+
     Private Sub Answer()
+        ' A dialog handler that pumps messages must not be entered again by this timer.
+        If Answering Then Return
+        Answering = True
+        Try
+            AnswerForms()
+        Finally
+            Answering = False
+        End Try
+    End Sub
+
+    Private Sub AnswerForms()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             Dim kind As String = f.GetType().Name
             If kind = "MessageBoxForm" Then

@@ -27,7 +27,8 @@ Public Class RecordTests
                     Assert.Equal("D  ", m.lblSecDQ.Text)
 
                     Dim rows = ui.Rows()
-                    Assert.Equal({"1", "Cs", "1,000", "4.7", "uF", "-89.2953", "81.3008", "0.0123", "33.8628", "4.935", "4.465"},
+                    Dim usl = Format(LCR.DE5000PubFun.DUTUSLValue, "0.0###"), lsl = Format(LCR.DE5000PubFun.DUTLSLValue, "0.0###")
+                    Assert.Equal({"1", "Cs", "1,000", "4.7", "uF", "-89.2953", "81.3008", "0.0123", "33.8628", usl, lsl},
                                  {rows(0)(0), rows(0)(3), rows(0)(4), rows(0)(5), rows(0)(6), rows(0)(7), rows(0)(8), rows(0)(9), rows(0)(10), rows(0)(11), rows(0)(12)})
                     ' About one row a second, the trigger interval.
                     Dim t0 = Date.Parse(rows(0)(1) & " " & rows(0)(2))

@@ -103,6 +103,12 @@ Public Class WindowTests
                            "2, 2026/12/15, 10:00:25, Cs, 1000, 4.7, uF, , , , , , ")
                 Assert.Equal({5.0, 25.0}, {c.Grid_X_Start, c.Grid_X_Stop})
                 Assert.Equal(Math.Max(4.7, usl), c.Grid_Y_Stop, 9)
+
+                ' A closed chart window opens again with the same readings.
+                ui.Forms.frmGraphic.Close()
+                ui.Main.GraphicToolStripMenuItem.PerformClick()
+                Assert.Same(c, LCR.DE5000PubFun.MyChart)
+                Assert.Equal({5.0, 25.0}, {c.Grid_X_Start, c.Grid_X_Stop})
                 Assert.Empty(ui.Boxes)
             End Sub)
     End Sub
