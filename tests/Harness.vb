@@ -26,6 +26,7 @@ Friend Class Ui
                 Dim ui As New Ui
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler timer.Tick, Sub() ui.Answer()
+                ' Mono drops a timer started on a thread that has no message queue yet.
                 Application.DoEvents()
                 timer.Start()
                 Try
