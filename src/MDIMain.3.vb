@@ -82,8 +82,13 @@ Partial Public Class MDIMain
 
             ListComPorts(Ports)
             LoadMySetting()
+            ' Mono makes a child's window again when its MdiParent is set after the window exists
+            ' (as in the child's Load), and leaves the first one on the screen.
+            frmGraphic.MdiParent = Me
             frmGraphic.Show()
+            frmGrid.MdiParent = Me
             frmGrid.Show()
+            frmMonitor.MdiParent = Me
             frmMonitor.Show()
             DefaultWindowsLocation()
             Timer1.Enabled = True
@@ -99,8 +104,11 @@ Partial Public Class MDIMain
     End Sub
 
     Public Sub DefaultWindowsLocation()
+        frmGrid.MdiParent = Me
         frmGrid.Show()
+        frmMonitor.MdiParent = Me
         frmMonitor.Show()
+        frmGraphic.MdiParent = Me
         frmGraphic.Show()
 
         ' Sizes and locations are set below, and they only take visible effect when the child is
@@ -242,8 +250,11 @@ Partial Public Class MDIMain
             End If
 
             If DUT.IsConnected Then
+                frmMonitor.MdiParent = Me
                 If My.Forms.m_frmMonitor Is Nothing Or frmMonitor.Visible = False Then frmMonitor.Show()
+                frmGrid.MdiParent = Me
                 If My.Forms.m_frmGrid Is Nothing Or frmGrid.Visible = False Then frmGrid.Show()
+                frmGraphic.MdiParent = Me
                 If My.Forms.m_frmGraphic Is Nothing Or frmGraphic.Visible = False Then frmGraphic.Show()
                 PauseToolStripButton.Enabled = True
                 PauseToolStripMenuItem.Enabled = True

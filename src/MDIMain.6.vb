@@ -250,6 +250,7 @@ Partial Public Class MDIMain
         ' The same pattern is used for each child window: show it, restore it to Normal, let the
         ' pending window messages run, then maximize it. This makes the window come up maximized
         ' even if it was already maximized or minimized.
+        frmMonitor.MdiParent = Me
         frmMonitor.Show()
         frmMonitor.WindowState = FormWindowState.Normal
         System.Windows.Forms.Application.DoEvents()
@@ -257,6 +258,7 @@ Partial Public Class MDIMain
     End Sub
 
     Private Sub GridToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GridToolStripButton.Click, GridToolStripMenuItem.Click, WGridToolStripMenuItem.Click
+        frmGrid.MdiParent = Me
         frmGrid.Show()
         frmGrid.WindowState = FormWindowState.Normal
         System.Windows.Forms.Application.DoEvents()
@@ -264,6 +266,7 @@ Partial Public Class MDIMain
     End Sub
 
     Private Sub GraphicToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraphicToolStripButton.Click, GraphicToolStripMenuItem.Click, WGraphicToolStripMenuItem.Click
+        frmGraphic.MdiParent = Me
         frmGraphic.Show()
         frmGraphic.WindowState = FormWindowState.Normal
         System.Windows.Forms.Application.DoEvents()

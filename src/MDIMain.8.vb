@@ -112,7 +112,11 @@ Partial Public Class MDIMain
                             If oColumn.Visible = True Then
                                 e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray), New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
-                                e.Graphics.DrawString(oColumn.HeaderText, oColumn.InheritedStyle.Font, New SolidBrush(oColumn.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
+                                ' Mono takes a text's own coordinates on a printer's page as
+                                ' points, so the text is moved to its cell by a translation.
+                                e.Graphics.TranslateTransform(CType(oColumnLefts(nCount), Integer), nTop)
+                                e.Graphics.DrawString(oColumn.HeaderText, oColumn.InheritedStyle.Font, New SolidBrush(oColumn.InheritedStyle.ForeColor), New RectangleF(0, 0, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
+                                e.Graphics.TranslateTransform(-CType(oColumnLefts(nCount), Integer), -nTop)
                                 nCount += 1
                             End If
                         Next
@@ -131,7 +135,9 @@ Partial Public Class MDIMain
                             If oColumnTypes(nCount2) Is GetType(DataGridViewTextBoxColumn) OrElse oColumnTypes(nCount2) Is GetType(DataGridViewLinkColumn) Then
 
                                 If Not IsNothing(oCell.Value) Then
-                                    e.Graphics.DrawString(oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
+                                    e.Graphics.TranslateTransform(CType(oColumnLefts(nCount2), Integer), nTop)
+                                    e.Graphics.DrawString(oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(0, 0, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
+                                    e.Graphics.TranslateTransform(-CType(oColumnLefts(nCount2), Integer), -nTop)
                                 End If
 
                             ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewButtonColumn) Then
@@ -203,14 +209,22 @@ Partial Public Class MDIMain
         Dim sPageNo As String = nPageNo.ToString + " of " + Math.Ceiling(frmGrid.DataGridView1.Rows.Count / RowsPerPage).ToString
 
         ' The footer is centred horizontally, 31 units below the bottom margin.
-        e.Graphics.DrawString(sPageNo, frmGrid.DataGridView1.Font, Brushes.Black, e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(sPageNo, frmGrid.DataGridView1.Font, e.MarginBounds.Width).Width) / 2, e.MarginBounds.Top + e.MarginBounds.Height + 31)
+        Dim nFooterLeft As Single = e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(sPageNo, frmGrid.DataGridView1.Font, e.MarginBounds.Width).Width) / 2
+        ' Moved there by a translation, as the cells' text (see PrintPage).
+        e.Graphics.TranslateTransform(nFooterLeft, e.MarginBounds.Bottom + 31)
+        e.Graphics.DrawString(sPageNo, frmGrid.DataGridView1.Font, Brushes.Black, 0, 0)
+        e.Graphics.TranslateTransform(-nFooterLeft, -(e.MarginBounds.Bottom + 31))
 
     End Sub
 
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripButton.Click, PrintPreviewToolStripMenuItem.Click
         PrintPreviewDialog1.Document = PrintDocument1
+        ' Mono's preview leaves its own controller on the document, and a later Print would draw
+        ' into a preview again.
+        Dim oController As PrintController = PrintDocument1.PrintController
         PrintPreviewDialog1.ShowDialog()
+        PrintDocument1.PrintController = oController
 
 
     End Sub

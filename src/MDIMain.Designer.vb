@@ -416,6 +416,8 @@ Partial Class MDIMain
         '
         Me.RealTimeToolStripTextBox.ReadOnly = True
         Me.RealTimeToolStripTextBox.Size = New System.Drawing.Size(130, 25)
+        ' Mono lays the box out at the width of its text, none yet, below this minimum.
+        Me.RealTimeToolStripTextBox.TextBox.MinimumSize = New System.Drawing.Size(130, 0)
         Me.RealTimeToolStripTextBox.Name = "RealTimeToolStripTextBox"
         '
         'StatusStrip

@@ -5,7 +5,8 @@ Public Class frmMonitor
     Public oHeight As Double
     Public WFactor As Double
     Public HFactor As Double
-    Dim DefaultRowHight As Integer = 17
+    ' Mono draws no cell text in rows less than 18 px high with its default font.
+    Dim DefaultRowHight As Integer = 18
     Private Sub frmMonitor_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         MDIMain.WMonitorToolStripMenuItem.Checked = True
     End Sub
@@ -430,10 +431,13 @@ Public Class frmMonitor
 
     Private Sub chkShowMax_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowMax.CheckedChanged
         DataGridView1.Columns("ColMax").Visible = chkShowMax.Checked
+        ' Mono fills the columns' widths again only on a layout.
+        DataGridView1.PerformLayout()
     End Sub
 
     Private Sub chkShowMin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowMin.CheckedChanged
         DataGridView1.Columns("ColMin").Visible = chkShowMin.Checked
+        DataGridView1.PerformLayout()
     End Sub
 
     Private Sub cboStdUnit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStdUnit.SelectedIndexChanged

@@ -125,17 +125,20 @@ Public Class frmOption
             ' Only when the X mode actually changed are the stored x values of the reading trace
             ' rebuilt. In time mode each x is the number of seconds since the first point: points
             ' at 10:00:00 and 10:01:30 give 0 and 90. In index mode each x is its record index.
-            ' The first point is the time baseline, so the trace order matters.
+            ' The first point is the time baseline, so the trace order matters. TTimeSpan follows
+            ' to the last x, where the chart's last width ends.
             If tryScaleX <> optXScaleMode Then
                 If Not MyChart.Trace3 Is Nothing Then
                     If optXScaleMode = MyCanvasII.ScaleMode.Datetime Then
                         ' UBound of an empty array is -1, so an empty trace skips the loop.
                         For i = 0 To UBound(MyChart.Trace3)
                             MyChart.Trace3(i).x = DateDiff(DateInterval.Second, MyChart.Trace3(0).PDateTime, MyChart.Trace3(i).PDateTime)
+                            TTimeSpan = MyChart.Trace3(i).x
                         Next
                     Else
                         For i = 0 To UBound(MyChart.Trace3)
                             MyChart.Trace3(i).x = MyChart.Trace3(i).PIndex
+                            TTimeSpan = MyChart.Trace3(i).x
                         Next
                     End If
                 End If

@@ -92,6 +92,10 @@ Public Class PrintTests
             Sub(ui)
                 OpenRows(ui, 100)
                 ui.Forms.frmGrid.DataGridView1.Columns("Theta Value").Visible = False
+                ' A Print Preview first: the print after it still goes to the printer.
+                ui.OnDialog = AddressOf CancelPrint
+                ui.Main.PrintDataToolStripMenuItem.PerformClick()
+                Assert.NotNull(Preview(ui))
                 ui.OnDialog = Function(f)
                                   Ui.Click(f, "OK")
                                   Return True
@@ -107,9 +111,13 @@ Public Class PrintTests
         Loop
         Assert.NotNull(pdf)
         Threading.Thread.Sleep(1000)
-        ' The printer gets the table's pages. (Mono's print path draws little of their text; the
-        ' preview shows it.)
+        ' The printer gets the table's pages: the header, the rows' values but the hidden column's, and the footer.
         Dim info = Process.Start(New ProcessStartInfo("pdfinfo", """" & pdf & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Matches("Pages:\s+[2-9]", info)
+        Dim text = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        For Each value In {"Index", "Reading", "2026/12/15", "10:01:40", "4.7", "81.3008", "33.8628", "4.935", "1 of "}
+            Assert.Contains(value, text)
+        Next
+        Assert.DoesNotContain("-89.2953", text)
     End Sub
 End Class

@@ -38,6 +38,13 @@ Public Class RecordTests
                         Assert.Equal({"4.7000", "4.7000", "4.7000"}, {.Cells("ColMax").Value, .Cells("ColMin").Value, .Cells("ColAvg").Value})
                     End With
                     Assert.Equal("0.0123", m.DataGridView1.Rows(LCR.DE5000PubFun.MRowD).Cells("ColAvg").Value)
+                    ' The table draws its text, its last column included, at the window's first size.
+                    Dim shot As New Bitmap(m.DataGridView1.Width, m.DataGridView1.Height)
+                    m.DataGridView1.DrawToBitmap(shot, New Rectangle(Point.Empty, shot.Size))
+                    Dim cell = m.DataGridView1.GetCellDisplayRectangle(m.DataGridView1.Columns("ColAvg").Index, LCR.DE5000PubFun.MRowReading, False)
+                    cell.Inflate(-2, -2)
+                    Dim back = shot.GetPixel(cell.Left, cell.Top).ToArgb()
+                    Assert.Contains(Enumerable.Range(cell.Left, Math.Max(cell.Width, 0)), Function(x) Enumerable.Range(cell.Top, cell.Height).Any(Function(y) shot.GetPixel(x, y).ToArgb() <> back))
                     Assert.True(LCR.DE5000PubFun.MyChart.Trace3.Length >= rows.Count)
                     Assert.Equal(4.7, LCR.DE5000PubFun.MyChart.Trace3(0).y, 6)
                     Assert.Empty(ui.Boxes)

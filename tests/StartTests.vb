@@ -9,6 +9,7 @@ Public Class StartTests
                 Dim app = LCR.My.MyProject.Application
                 Dim title As String = Nothing
                 Dim children As String() = Nothing
+                Dim clock As String = Nothing, clockWidth As Integer, clockAt As Date
                 Dim failure As Exception = Nothing
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 2000}
                 AddHandler timer.Tick,
@@ -18,6 +19,9 @@ Public Class StartTests
                         Try
                             title = main.Text
                             children = main.MdiChildren.Where(Function(f) f.Visible).Select(Function(f) f.Text).OrderBy(Function(t) t).ToArray()
+                            clock = main.RealTimeToolStripTextBox.Text
+                            clockWidth = main.RealTimeToolStripTextBox.TextBox.Width
+                            clockAt = Now
                             With LCR.My.MyProject.Forms.frmMonitor
                                 .radioManual.Checked = True
                                 .cboStdUnit.SelectedItem = "nF"
@@ -34,6 +38,9 @@ Public Class StartTests
                 If failure IsNot Nothing Then Throw failure
                 Assert.Contains("(Ver:" & app.Info.Version.ToString() & ")", title)
                 Assert.Equal({"Graphic", "Grid", "Monitor"}, children)
+                ' The toolbar's clock shows the time.
+                Assert.InRange(clockWidth, 100, 200)
+                Assert.InRange((clockAt - Date.ParseExact(clock, "yyyy/MM/dd HH:mm:ss", Nothing)).TotalSeconds, 0, 2)
                 Assert.Empty(ui.Boxes)
 
                 ' The settings were saved on the way out, to the file that the next start reads.

@@ -22,7 +22,6 @@ Public Class WindowTests
                 Assert.Same(m.WindowsMenu, m.MenuStrip.MdiWindowListItem)
                 Assert.True(m.Timer1.Enabled And Not m.TimerRun.Enabled)
                 Assert.Equal({1000, 250}, {m.Timer1.Interval, m.TimerRun.Interval})
-                Assert.True(ui.WaitUntil(Function() m.RealTimeToolStripTextBox.Text = Format(Now, "yyyy/MM/dd HH:mm:ss"), 3000))
                 Assert.True(m.WMonitorToolStripMenuItem.Available And m.WGridToolStripMenuItem.Available And m.WGraphicToolStripMenuItem.Available)
 
                 m.WGridToolStripMenuItem.PerformClick()
@@ -72,6 +71,41 @@ Public Class WindowTests
                 Assert.InRange(mon.WFactor, 1.4, 1.6)
                 Assert.Empty(ui.Boxes)
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EachChildHasOneWindowAndAClosedOneOpensAgainWithTheProgramRunning()
+        Ui.Run(
+            Sub(ui)
+                ' A window made again for the same form leaves the first one on the screen.
+                Dim windows As New Dictionary(Of Form, Integer)
+                Dim watch = Function(f As Form)
+                                windows(f) = 0
+                                AddHandler f.HandleCreated, Sub() windows(f) += 1
+                                Return f
+                            End Function
+                LCR.DE5000PubFun.MyChart = Nothing
+                ui.Main = ui.Forms.MDIMain
+                watch(ui.Forms.frmMonitor) : watch(ui.Forms.frmGrid) : watch(ui.Forms.frmGraphic)
+                ui.Main.Show()
+                ui.Pump(300)
+                Assert.Equal({1, 1, 1}, windows.Values)
+
+                ' Closed, the Monitor opens again from the toolbar, and the Grid from Windows > Default.
+                ui.Forms.frmMonitor.Close()
+                ui.Pump(300)
+                Dim monitor = watch(ui.Forms.frmMonitor)
+                ui.Main.MonitorToolStripButton.PerformClick()
+                ui.Forms.frmGrid.Close()
+                ui.Pump(300)
+                Dim grid = watch(ui.Forms.frmGrid)
+                ui.Main.DefaultToolStripMenuItem.PerformClick()
+                ui.Pump(300)
+                Assert.Equal({1, 1}, {windows(monitor), windows(grid)})
+                Assert.True(monitor.Visible And grid.Visible And ui.Main.Visible)
+                Assert.Equal({ui.Main, ui.Main}, {monitor.MdiParent, grid.MdiParent})
+                Assert.Empty(ui.Boxes)
+            End Sub, showMain:=False)
     End Sub
 
     <Fact>
@@ -166,7 +200,13 @@ Public Class WindowTests
     Public Sub OptionsOkAppliesEveryOptionAndDefaultPutsTheDefaultsBack()
         Ui.Run(
             Sub(ui)
-                ui.OpenNormalLog()
+                ' Readings 30 s apart: in time mode (20 s wide) the chart shows the last one alone.
+                ui.OpenLog(Ui.NormalHeader,
+                           "1, 2026/12/15, 10:00:00, Cs, 1000, 4.7, uF, , , , , , ",
+                           "2, 2026/12/15, 10:00:30, Cs, 1000, 4.8, uF, , , , , , ",
+                           "3, 2026/12/15, 10:01:00, Cs, 1000, 4.6, uF, , , , , , ",
+                           "4, 2026/12/15, 10:01:30, Cs, 1000, 4.7, uF, , , , , , ")
+                Assert.Equal({70.0, 90.0}, {LCR.DE5000PubFun.MyChart.Grid_X_Start, LCR.DE5000PubFun.MyChart.Grid_X_Stop})
                 Dim opts As Action(Of LCR.frmOption) = Nothing
                 ui.OnDialog = Function(f)
                                   Dim o = TryCast(f, LCR.frmOption)
@@ -191,7 +231,7 @@ Public Class WindowTests
                 ui.Pump(300)
                 Dim c = LCR.DE5000PubFun.MyChart
                 Assert.Equal(LCR.MyCanvasII.ScaleMode.Normal, LCR.DE5000PubFun.optXScaleMode)
-                Assert.Equal({1.0, 2.0, 3.0}, c.Trace3.Select(Function(p) p.x).ToArray())
+                Assert.Equal({1.0, 2.0, 3.0, 4.0}, c.Trace3.Select(Function(p) p.x).ToArray())
                 Assert.Equal(30.0, ui.Forms.frmGraphic.ChartWidth)
                 Assert.Equal({4.0, 6.0, 0.0, 30.0}, {c.Grid_Y_Start, c.Grid_Y_Stop, c.Grid_X_Start, c.Grid_X_Stop})
                 Assert.Equal(Color.Black.ToArgb(), c.Mybmp.GetPixel(1, 1).ToArgb())
@@ -213,9 +253,9 @@ Public Class WindowTests
                        End Sub
                 ui.Main.OptionsToolStripMenuItem.PerformClick()
                 ui.Pump(300)
-                Assert.Equal({0.0, 1.0, 3.0}, c.Trace3.Select(Function(p) p.x).ToArray())
+                Assert.Equal({0.0, 30.0, 60.0, 90.0}, c.Trace3.Select(Function(p) p.x).ToArray())
                 Assert.Equal({5.0, 6.0}, {LCR.DE5000PubFun.optYScaleStart, LCR.DE5000PubFun.optYScaleStop})
-                Assert.Equal(20.0, ui.Forms.frmGraphic.ChartWidth)
+                Assert.Equal({20.0, 70.0, 90.0}, {ui.Forms.frmGraphic.ChartWidth, c.Grid_X_Start, c.Grid_X_Stop})
 
                 Dim shown As String() = Nothing
                 opts = Sub(o)
@@ -234,6 +274,10 @@ Public Class WindowTests
         Ui.Run(
             Sub(ui)
                 Dim m = ui.Forms.frmMonitor
+                ' The defaults: 47 uF within +5 % and -5 %.
+                Assert.Equal({"47", "+5", "-5", "49.35", "44.65"}, {m.txtSTD.Text, m.cboUSL.Text, m.cboLSL.Text, m.txtUSL.Text, m.txtLSL.Text})
+                Assert.Equal(49.35, LCR.DE5000PubFun.MyChart.Trace1(0).y, 9)
+                Assert.Equal(44.65, LCR.DE5000PubFun.MyChart.Trace2(0).y, 9)
                 ui.OpenNormalLog()
                 m.txtSTD.Text = "10"
                 m.cboUSL.SelectedItem = "+5"

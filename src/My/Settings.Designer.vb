@@ -66,7 +66,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("5")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("+5")>  _
         Public Property ComponentUSLPercent() As String
             Get
                 Return CType(Me("ComponentUSLPercent"),String)
@@ -78,7 +78,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("5")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("-5")>  _
         Public Property ComponentLSLPercent() As String
             Get
                 Return CType(Me("ComponentLSLPercent"),String)
