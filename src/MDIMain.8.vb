@@ -112,11 +112,7 @@ Partial Public Class MDIMain
                             If oColumn.Visible = True Then
                                 e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray), New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
-                                ' Mono takes a text's own coordinates on a printer's page as
-                                ' points, so the text is moved to its cell by a translation.
-                                e.Graphics.TranslateTransform(CType(oColumnLefts(nCount), Integer), nTop)
-                                e.Graphics.DrawString(oColumn.HeaderText, oColumn.InheritedStyle.Font, New SolidBrush(oColumn.InheritedStyle.ForeColor), New RectangleF(0, 0, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
-                                e.Graphics.TranslateTransform(-CType(oColumnLefts(nCount), Integer), -nTop)
+                                DrawPrintString(e.Graphics, oColumn.HeaderText, oColumn.InheritedStyle.Font, New SolidBrush(oColumn.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
                                 nCount += 1
                             End If
                         Next
@@ -135,9 +131,7 @@ Partial Public Class MDIMain
                             If oColumnTypes(nCount2) Is GetType(DataGridViewTextBoxColumn) OrElse oColumnTypes(nCount2) Is GetType(DataGridViewLinkColumn) Then
 
                                 If Not IsNothing(oCell.Value) Then
-                                    e.Graphics.TranslateTransform(CType(oColumnLefts(nCount2), Integer), nTop)
-                                    e.Graphics.DrawString(oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(0, 0, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
-                                    e.Graphics.TranslateTransform(-CType(oColumnLefts(nCount2), Integer), -nTop)
+                                    DrawPrintString(e.Graphics, oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
                                 End If
 
                             ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewButtonColumn) Then
@@ -209,12 +203,20 @@ Partial Public Class MDIMain
         Dim sPageNo As String = nPageNo.ToString + " of " + Math.Ceiling(frmGrid.DataGridView1.Rows.Count / RowsPerPage).ToString
 
         ' The footer is centred horizontally, 31 units below the bottom margin.
-        Dim nFooterLeft As Single = e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(sPageNo, frmGrid.DataGridView1.Font, e.MarginBounds.Width).Width) / 2
-        ' Moved there by a translation, as the cells' text (see PrintPage).
-        e.Graphics.TranslateTransform(nFooterLeft, e.MarginBounds.Bottom + 31)
-        e.Graphics.DrawString(sPageNo, frmGrid.DataGridView1.Font, Brushes.Black, 0, 0)
-        e.Graphics.TranslateTransform(-nFooterLeft, -(e.MarginBounds.Bottom + 31))
+        ' An empty layout size draws at the point, unbounded.
+        DrawPrintString(e.Graphics, sPageNo, frmGrid.DataGridView1.Font, Brushes.Black, New RectangleF(e.MarginBounds.Left + (e.MarginBounds.Width - e.Graphics.MeasureString(sPageNo, frmGrid.DataGridView1.Font, e.MarginBounds.Width).Width) / 2, e.MarginBounds.Top + e.MarginBounds.Height + 31, 0, 0), Nothing)
 
+    End Sub
+
+    ''' <summary>
+    ''' DrawString on a printed page. Mono takes a text's own coordinates on a printer's page as
+    ''' points, while it converts a translation from the page's units, so the text is moved to its
+    ''' place by a translation and drawn at the origin.
+    ''' </summary>
+    Private Sub DrawPrintString(ByVal g As Graphics, ByVal s As String, ByVal font As Font, ByVal brush As Brush, ByVal layout As RectangleF, ByVal format As StringFormat)
+        g.TranslateTransform(layout.X, layout.Y)
+        g.DrawString(s, font, brush, New RectangleF(PointF.Empty, layout.Size), format)
+        g.TranslateTransform(-layout.X, -layout.Y)
     End Sub
 
 
