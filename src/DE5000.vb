@@ -7,7 +7,7 @@ Public Class DE5000
 
     Private PerformFreq As Long
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
 
     Public Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Long) As Short
 
@@ -63,7 +63,7 @@ Public Class DE5000
     '2010/3/28 Tools
     Public Function Connect() As Boolean
         ' Opens the port at 9600 baud, 8 data bits, no parity, one stop bit and no handshake. If
-        ' the port is already open, it does nothing.
+        ' the port is already open, it does nothing. Returns True when the port is connected.
         Dim IsRePort As Boolean
         Dim i As Integer
         Dim TEx, Tmsg As String
@@ -114,6 +114,7 @@ Public Class DE5000
 
         Loop Until IsRePort = False
 
+        Return TIsConnected
     End Function
 
     ''' <summary>
@@ -844,21 +845,21 @@ Public Class DE5000
             End If
 
 
-            ' The secondary dash, OL and count flags are read from offset 9, the same bits as the
-            ' primary ones.
-            If Bit_Status(9, 5) = 1 Then
+            ' The secondary dash, OL and count flags are bits 5 to 7 of offset 14, as the primary
+            ' ones are of offset 9.
+            If Bit_Status(14, 5) = 1 Then
                 Secondary_Show_Dash = True
             Else
                 Secondary_Show_Dash = False
             End If
 
-            If Bit_Status(9, 6) = 1 Then
+            If Bit_Status(14, 6) = 1 Then
                 Secondary_Show_OL = True
             Else
                 Secondary_Show_OL = False
             End If
 
-            If Bit_Status(9, 7) = 1 Then
+            If Bit_Status(14, 7) = 1 Then
                 Secondary_Display_Count = 20000
             Else
                 Secondary_Display_Count = 2000

@@ -38,7 +38,7 @@ Partial Public Class LedDisplay
 
         ' Maps the logical area onto the bitmap, e.g. 260x100 pixels gives a scale of 2 in each
         ' direction.
-        MyGraphic.ScaleTransform(Width / DigTotalW, Height / DigTotalH)
+        MyGraphic.ScaleTransform(Mybmp.Width / DigTotalW, Mybmp.Height / DigTotalH)
         ' Applied after the scale, so this half-margin offset is in logical units and leaves an
         ' equal margin on the left and top.
         MyGraphic.TranslateTransform(DigMargin / 2, DigMargin / 2)
@@ -58,6 +58,8 @@ Partial Public Class LedDisplay
         Dim j As Integer
         Dim digdot As String
         LastText = s
+        ' The culture's decimal separator, a comma in some, lights the decimal point as a dot does.
+        s = Replace(s, Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")
 
         ' Dots are left out of the length so padding counts only digit positions, e.g. "1.23" on 5
         ' digits gets two leading spaces.

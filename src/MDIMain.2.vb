@@ -18,6 +18,7 @@ Partial Public Class MDIMain
         Dim strLine As String
         Dim cDateTime As New DateTime
         Dim MType As Integer
+        Dim sr As IO.StreamReader = Nothing
 
         ' Answering Yes saves through the save command before the grid is cleared. Answering No
         ' drops the flag, so the unsaved data is not offered again.
@@ -67,10 +68,11 @@ Partial Public Class MDIMain
                     ' The header line is counted too, so there is one slot for every line in the
                     ' file. A 101-line file gives 101 slots, indices 0 to 100.
                     ReDim MyChart.Trace3(RecCount - 1)
+                    DPIndex = 0
                     Dim strData As String()
                     ModulePublicFunction.Delay(10)
                     '-------------
-                    Dim sr As New IO.StreamReader(strFile, False)
+                    sr = New IO.StreamReader(strFile, False)
                     Do While sr.Peek > 0
                         ' Assigned before the current reading is replaced, so ShowMaxMinAvg is
                         ' given the previous reading and the current one.
@@ -209,9 +211,10 @@ Partial Public Class MDIMain
                     ' and refreshes the chart.
                     MsgBox(ex.ToString)
                 Finally
-                    ' Runs even after an error, trimming Trace3 to the points actually charted.
-                    ' For example, 101 slots with 60 matching readings leaves 60. With none,
-                    ' DPIndex is 0 and the array ends up empty.
+                    ' Runs even after an error, closing the file and trimming Trace3 to the points
+                    ' actually charted. For example, 101 slots with 60 matching readings leaves 60.
+                    ' With none, DPIndex is 0 and the array ends up empty.
+                    If Not IsNothing(sr) Then sr.Close()
                     ReDim Preserve MyChart.Trace3(DPIndex - 1)
                     frmGraphic.RefreshMychart()
                     Cursor = Cursors.Default

@@ -528,7 +528,7 @@ Partial Public Class MDIMain
             ReadByteOK = DUT.ReadIncomBytes(TempByte)
 
             If ReadByteOK Then
-                If inByteCount = 0 Then
+                If IsNothing(Inbytes) Then
                     ReDim Preserve Inbytes(inByteCount + UBound(TempByte))
                     TempByte.CopyTo(Inbytes, inByteCount)
                 Else

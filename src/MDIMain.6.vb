@@ -49,7 +49,11 @@ Partial Public Class MDIMain
         frmMonitor.lblPriRp.Visible = DUT.Status_MMode_R And DUT.Status_ModeParallel
         frmMonitor.lblPriDCR.Visible = DUT.Status_MMode_DCR
         ' UCase makes the match ignore letter case. The cases must stay in upper case. "MH" and
-        ' "MF" mean milli, while "MOHM" means mega.
+        ' "MF" mean milli, while "MOHM" means mega. The labels are hidden first, so an unknown unit
+        ' leaves none of them showing.
+        frmMonitor.lblPriOHM.Visible = False
+        frmMonitor.lblPriH.Visible = False
+        frmMonitor.lblPriF.Visible = False
         Select Case UCase(DUT.Primary_Unit)
             Case "OHM"
                 frmMonitor.lblPriOHM.Text = " Ω"
@@ -146,8 +150,7 @@ Partial Public Class MDIMain
             frmMonitor.lblSecDQ.Visible = False
         End If
         ' All secondary unit labels are hidden first, so an unknown unit leaves none of them
-        ' showing. The primary block above has no such reset, so an unknown primary unit leaves
-        ' the primary unit labels as they were.
+        ' showing.
         frmMonitor.lblSecOHM.Visible = False
         frmMonitor.lblSecH.Visible = False
         frmMonitor.lblSecF.Visible = False

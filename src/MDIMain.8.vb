@@ -58,6 +58,7 @@ Partial Public Class MDIMain
             ' The column layout is kept in Static lists and rebuilt only on page 1. Later pages
             ' reuse it, so columns must not be shown, hidden or resized during a job.
             If nPageNo = 1 Then
+                nHeadHeight = 0
                 oColumnWidths.Clear()
                 oColumnLefts.Clear()
                 oColumnTypes.Clear()
@@ -69,9 +70,9 @@ Partial Public Class MDIMain
                         ' nTotalWidth must be nonzero here.
                         Dim nColWidth As Int16 = CType(Math.Floor(oColumn.Width / nTotalWidth * e.MarginBounds.Width), Int16)
 
-                        ' This is overwritten for every column, so the last visible column's
-                        ' header height sets the height of the header and of every data row.
-                        nHeadHeight = e.Graphics.MeasureString(oColumn.HeaderText, oColumn.InheritedStyle.Font, nColWidth).Height + 15
+                        ' The tallest visible column header sets the height of the header and of
+                        ' every data row.
+                        nHeadHeight = Math.Max(nHeadHeight, e.Graphics.MeasureString(oColumn.HeaderText, oColumn.InheritedStyle.Font, nColWidth).Height + 15)
 
                         oColumnLefts.Add(nLeft)
                         oColumnWidths.Add(nColWidth)
@@ -87,9 +88,10 @@ Partial Public Class MDIMain
 
                 Dim oRow As DataGridViewRow = frmGrid.DataGridView1.Rows(nRowPos)
 
-                ' The fit test runs before a row is drawn. On a page break nRowPos is not
-                ' advanced, so the row that did not fit is the first row on the next page.
-                If nTop + nHeadHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
+                ' The fit test runs before a row is drawn, on the row's bottom edge. On a page break
+                ' nRowPos is not advanced, so the row that did not fit is the first row on the next
+                ' page.
+                If nTop + 2 * nHeadHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
 
                     ' nRowCount is local and restarts on each page, so it counts only the rows on
                     ' this page. The total is estimated from it: 95 rows at 40 per page prints "1
@@ -110,9 +112,11 @@ Partial Public Class MDIMain
                         Dim nCount As Short = 0
                         For Each oColumn As DataGridViewColumn In frmGrid.DataGridView1.Columns
                             If oColumn.Visible = True Then
-                                e.Graphics.FillRectangle(New SolidBrush(Drawing.Color.LightGray), New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
+                                e.Graphics.FillRectangle(Brushes.LightGray, New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight))
-                                DrawPrintString(e.Graphics, oColumn.HeaderText, oColumn.InheritedStyle.Font, New SolidBrush(oColumn.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
+                                Using oBrush As New SolidBrush(oColumn.InheritedStyle.ForeColor)
+                                    DrawPrintString(e.Graphics, oColumn.HeaderText, oColumn.InheritedStyle.Font, oBrush, New RectangleF(CType(oColumnLefts(nCount), Integer), nTop, CType(oColumnWidths(nCount), Integer), nHeadHeight), oStringFormat)
+                                End Using
                                 nCount += 1
                             End If
                         Next
@@ -126,30 +130,33 @@ Partial Public Class MDIMain
                         If oCell.Visible = True Then
                             ' Entries in oColumnTypes are indexed by the visible-cell counter.
                             ' This lines up only because the same Visible filter and column order
-                            ' were used when the list was built. Other column types get only a
-                            ' border.
+                            ' were used when the list was built. Other column types, and an image
+                            ' cell with no image, get only a border.
                             If oColumnTypes(nCount2) Is GetType(DataGridViewTextBoxColumn) OrElse oColumnTypes(nCount2) Is GetType(DataGridViewLinkColumn) Then
 
                                 If Not IsNothing(oCell.Value) Then
-                                    DrawPrintString(e.Graphics, oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
+                                    Using oBrush As New SolidBrush(oCell.InheritedStyle.ForeColor)
+                                        DrawPrintString(e.Graphics, oCell.Value.ToString, oCell.InheritedStyle.Font, oBrush, New RectangleF(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight), oStringFormat)
+                                    End Using
                                 End If
 
                             ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewButtonColumn) Then
 
                                 ' oButton, oCheckbox and oComboBox must already exist. They are
-                                ' drawn off-screen into bitmaps, and a cell holding Nothing throws
-                                ' here.
-                                oButton.Text = oCell.Value.ToString
+                                ' drawn off-screen into bitmaps; a cell holding Nothing prints
+                                ' empty.
+                                oButton.Text = Convert.ToString(oCell.Value)
                                 oButton.Size = New Size(CType(oColumnWidths(nCount2), Integer), nHeadHeight)
                                 Dim nBitmap As New Bitmap(oButton.Width, oButton.Height)
                                 oButton.DrawToBitmap(nBitmap, New Rectangle(0, 0, nBitmap.Width, nBitmap.Height))
                                 e.Graphics.DrawImage(nBitmap, New Point(CType(oColumnLefts(nCount2), Integer), nTop))
+                                nBitmap.Dispose()
 
                             ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewCheckBoxColumn) Then
 
                                 oCheckbox.Size = New Size(14, 14)
 
-                                oCheckbox.Checked = CType(oCell.Value, Boolean)
+                                oCheckbox.Checked = Not IsDBNull(oCell.Value) AndAlso CType(oCell.Value, Boolean)
 
                                 Dim nBitmap As New Bitmap(CType(oColumnWidths(nCount2), Integer), nHeadHeight)
                                 Dim nTempGraphics As Graphics = Graphics.FromImage(nBitmap)
@@ -158,6 +165,8 @@ Partial Public Class MDIMain
                                 ' (33, 8).
                                 oCheckbox.DrawToBitmap(nBitmap, New Rectangle(CType(((nBitmap.Width - oCheckbox.Width) / 2), Integer), CType(((nBitmap.Height - oCheckbox.Height) / 2), Integer), oCheckbox.Width, oCheckbox.Height))
                                 e.Graphics.DrawImage(nBitmap, New Point(CType(oColumnLefts(nCount2), Integer), nTop))
+                                nTempGraphics.Dispose()
+                                nBitmap.Dispose()
 
                             ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewComboBoxColumn) Then
 
@@ -166,12 +175,15 @@ Partial Public Class MDIMain
 
                                 oComboBox.DrawToBitmap(nBitmap, New Rectangle(0, 0, nBitmap.Width, nBitmap.Height))
                                 e.Graphics.DrawImage(nBitmap, New Point(CType(oColumnLefts(nCount2), Integer), nTop))
+                                nBitmap.Dispose()
                                 ' The text is shifted 1 px right and made 16 px narrower so it
                                 ' stays clear of the right edge of the drawn combo box.
-                                e.Graphics.DrawString(oCell.Value.ToString, oCell.InheritedStyle.Font, New SolidBrush(oCell.InheritedStyle.ForeColor), New RectangleF(CType(oColumnLefts(nCount2) + 1, Integer), nTop, CType(oColumnWidths(nCount2) - 16, Integer), nHeadHeight), oStringFormatComboBox)
+                                Using oBrush As New SolidBrush(oCell.InheritedStyle.ForeColor)
+                                    e.Graphics.DrawString(Convert.ToString(oCell.Value), oCell.InheritedStyle.Font, oBrush, New RectangleF(CType(oColumnLefts(nCount2) + 1, Integer), nTop, CType(oColumnWidths(nCount2) - 16, Integer), nHeadHeight), oStringFormatComboBox)
+                                End Using
 
 
-                            ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewImageColumn) Then
+                            ElseIf oColumnTypes(nCount2) Is GetType(DataGridViewImageColumn) AndAlso TypeOf oCell.Value Is Image Then
 
                                 Dim oCellSize As Rectangle = New Rectangle(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight)
                                 Dim oImageSize As Size = CType(oCell.Value, Image).Size
@@ -290,31 +302,31 @@ Partial Public Class MDIMain
             Cursor = Cursors.WaitCursor
             ' The grid's last row is not exported, so a grid with a single row counts as empty.
             If frmGrid.DataGridView1.RowCount > 1 Then
-                Dim sw As New StreamWriter(saveFileFullName, False)
+                Using sw As New StreamWriter(saveFileFullName, False)
 
-                'Write columns
-                For ii = 0 To frmGrid.DataGridView1.Columns.Count - 1
-                    strLine = strLine & frmGrid.DataGridView1.Columns(ii).HeaderText & ", "
-                Next
-                ' This drops the trailing ", " left after the last header.
-                strLine = Mid(strLine, 1, strLine.Length - 2)
-                sw.WriteLine(strLine)
-
-                'Write table data
-                For jj = 0 To frmGrid.DataGridView1.RowCount - 2
-                    strLine = ""
-
+                    'Write columns
                     For ii = 0 To frmGrid.DataGridView1.Columns.Count - 1
-                        ' Commas are removed from values rather than quoted, so "1,000" is written
-                        ' as "1000".
-                        strLine = strLine & Replace(frmGrid.DataGridView1.Rows(jj).Cells(ii).Value, ",", "") & ", "
+                        strLine = strLine & frmGrid.DataGridView1.Columns(ii).HeaderText & ", "
                     Next
+                    ' This drops the trailing ", " left after the last header.
                     strLine = Mid(strLine, 1, strLine.Length - 2)
                     sw.WriteLine(strLine)
 
-                Next
+                    'Write table data
+                    For jj = 0 To frmGrid.DataGridView1.RowCount - 2
+                        strLine = ""
 
-                sw.Close()
+                        For ii = 0 To frmGrid.DataGridView1.Columns.Count - 1
+                            ' Commas are removed from values rather than quoted, so "1,000" is written
+                            ' as "1000".
+                            strLine = strLine & Replace(Convert.ToString(frmGrid.DataGridView1.Rows(jj).Cells(ii).Value), ",", "") & ", "
+                        Next
+                        strLine = Mid(strLine, 1, strLine.Length - 2)
+                        sw.WriteLine(strLine)
+
+                    Next
+
+                End Using
                 Cursor = Cursors.Default
                 ' The unsaved-data flag is cleared only after the file has been written.
                 PromptSave = False

@@ -58,7 +58,7 @@ Partial Public Class MDIMain
                     For Rdx = 0 To frmGrid.DataGridView1.RowCount - 2
                         FilenameStr = ""
                         For I = 0 To frmGrid.DataGridView1.Columns.Count - 1
-                            Tmp = frmGrid.DataGridView1.Rows.Item(Rdx).Cells(I).Value
+                            Tmp = Convert.ToString(frmGrid.DataGridView1.Rows.Item(Rdx).Cells(I).Value)
                             ' Commas are stripped from every value, so 1,234.5 is written as
                             ' 1234.5.
                             Tmp = Replace(Tmp, ",", "")
@@ -117,7 +117,6 @@ Partial Public Class MDIMain
                     xlApp = Nothing
                     xlBook = Nothing
 
-                    Me.Cursor = Cursors.Default
                     ' PromptSave is cleared only after a completed save. A cancelled dialog or an
                     ' exception leaves it set.
                     PromptSave = False
@@ -126,6 +125,8 @@ Partial Public Class MDIMain
                 End If
             Catch ex As Exception
                 MsgBox(ex.ToString())
+            Finally
+                Me.Cursor = Cursors.Default
             End Try
         End If
     End Sub

@@ -1,6 +1,6 @@
 Option Explicit On
 Module ModulePublicFunction
-    Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     Declare Function timeBeginPeriod Lib "winmm.dll" (ByVal uPeriod As Long) As Long
     Declare Function timeEndPeriod Lib "winmm.dll" (ByVal uPeriod As Long) As Long
     Declare Function QueryPerformanceCounter Lib "Kernel32" (ByRef X As Long) As Short

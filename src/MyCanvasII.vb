@@ -134,6 +134,9 @@ Public Class MyCanvasII
         CHeight = -(Grid_Y_Stop - Grid_Y_Start + Margin_Top + Margin_Bottom)
         CLeft = Grid_X_Start - Margin_Left
         CTop = Grid_Y_Stop + Margin_Top
+        ' The replaced bitmap and its Graphics are released.
+        MyGraphic.Dispose()
+        Mybmp.Dispose()
         If Width_Pix <= 0 Or Height_Pix <= 0 Then
             Mybmp = New Bitmap(160, 120)
         Else
@@ -445,7 +448,11 @@ Public Class MyCanvasII
         Dim BrushMainGridLabel As New SolidBrush(iStringColor)
         Dim MainGridLabelFont As New Font("Arial", 10)
         ' Trace pens are rebuilt from the color fields on every call, so a color change shows on
-        ' the next DrawGrid.
+        ' the next DrawGrid. The previous call's pens are released first.
+        If Not IsNothing(PenTrace1) Then PenTrace1.Dispose()
+        If Not IsNothing(PenTrace2) Then PenTrace2.Dispose()
+        If Not IsNothing(PenTrace3) Then PenTrace3.Dispose()
+        If Not IsNothing(PenTraceStd) Then PenTraceStd.Dispose()
         PenTrace1 = New Pen(Trace1Color, 2)
         PenTrace2 = New Pen(Trace2Color, 2)
         PenTrace3 = New Pen(Trace3Color, 2)
@@ -522,15 +529,17 @@ Public Class MyCanvasII
                 End If
                 ' Markers are drawn for every Trace3 point, even a single one, but only where x
                 ' lies inside the grid range. Y is not checked here.
+                Dim BrushTrace3 As New SolidBrush(PenTrace3.Color)
                 For j = 0 To UBound(Trace3)
                     If Trace3(j).x >= Grid_X_Start And Trace3(j).x <= Grid_X_Stop Then
                         ' Outlined, then filled in the trace color. Trace3 is drawn after the
                         ' other traces, so its markers sit on top.
                         DrawEllipse(PenTrace3, Trace3(j).x, Trace3(j).y, PixToCW(6), PixToCH(6))
-                        FillEllipse(New SolidBrush(PenTrace3.Color), Trace3(j).x, Trace3(j).y, PixToCW(6), PixToCH(6))
+                        FillEllipse(BrushTrace3, Trace3(j).x, Trace3(j).y, PixToCW(6), PixToCH(6))
                     End If
 
                 Next
+                BrushTrace3.Dispose()
             End If
 
             '
@@ -547,6 +556,7 @@ Public Class MyCanvasII
             Me.FillRectangle(BrushErase, CLeft, CTop, Grid_X_Start - CLeft - Me.PixToCW(1.2 * PenMainGrid.Width), -CHeight)
             ' Right margin, starting 1.5 pen widths past the right grid line.
             Me.FillRectangle(BrushErase, Grid_X_Stop + Me.PixToCW(1.5 * PenMainGrid.Width), CTop, CWidth, -CHeight)
+            BrushErase.Dispose()
             '------------------------------------------------------------------
             'draw outline
             DrawRectangle(PenMainGrid, Grid_X_Start, Grid_Y_Stop, Grid_X_Stop - Grid_X_Start, Grid_Y_Stop - Grid_Y_Start)
@@ -587,7 +597,7 @@ Public Class MyCanvasII
                     Case Else
                         LableStr = Format(Grid_X_Stop, "0")
                 End Select
-                LabelSize = TextRenderer.MeasureText(Grid_X_Stop, MainGridLabelFont)
+                LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
                 LableX = -PixToCW(LabelSize.Width) / 2 + Grid_X_Stop
                 LabelY = Grid_Y_Start + PixToCH(LabelSize.Height) / 2
                 DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
@@ -603,9 +613,9 @@ Public Class MyCanvasII
                 LabelY = -PixToCH(LabelSize.Height) / 2 + i
                 DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
             Next
-            ' Compares the formatted texts by text order, not by number, so a last label that
-            ' already prints as Grid_Y_Stop is not drawn twice.
-            If Format(i - step_y, FormatStyle_Y) < Format(Grid_Y_Stop, FormatStyle_Y) Then
+            ' Compares the formatted values as numbers, so a last label that already prints as
+            ' Grid_Y_Stop is not drawn twice.
+            If CDbl(Format(i - step_y, FormatStyle_Y)) < CDbl(Format(Grid_Y_Stop, FormatStyle_Y)) Then
                 LableStr = Format(Grid_Y_Stop, FormatStyle_Y)
                 LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
                 LableX = Grid_X_Start - PixToCW(LabelSize.Width)
@@ -624,6 +634,9 @@ Public Class MyCanvasII
             ' Any error skips the rest of the drawing and shows a message box.
             MsgBox(ex.ToString)
         End Try
+        PenMainGrid.Dispose()
+        BrushMainGridLabel.Dispose()
+        MainGridLabelFont.Dispose()
 
     End Sub
     '==================================================================================================
@@ -632,7 +645,7 @@ Public Class MyCanvasII
         ' Splits the seconds into hours, minutes and seconds and drops whole days. 3725 becomes
         ' 1:2:5 and then 01:02:05, and 90061 becomes 01:01:01.
         Dim Mins As Integer = Sec \ 60
-        Dim Secs As Integer = Sec Mod 60
+        Dim Secs As Integer = CLng(Sec) Mod 60
         Hour = Mins \ 60
         Minu = Mins Mod 60
         Doub = Hour \ 24

@@ -284,7 +284,8 @@ Public Class frmOption
 
     ''' <summary>
     ''' Seconds are clamped to 0 to 60. If the whole span is 10 seconds or less, seconds are set to
-    ''' 10: 0 min and 5 sec become 0 min and 10 sec. This only runs when the box loses focus.
+    ''' 10: 0 min and 5 sec become 0 min and 10 sec. This, like the same span check on the minutes,
+    ''' only runs when the box loses focus.
     ''' </summary>
     Private Sub txtXScaleSec_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtXScaleSec.Validating
 
@@ -300,6 +301,9 @@ Public Class frmOption
     Private Sub txtXScaleMin_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtXScaleMin.Validating
         If Val(txtXScaleMin.Text) < 0 Then
             txtXScaleMin.Text = 0
+        End If
+        If Val(txtXScaleMin.Text) * 60 + Val(txtXScaleSec.Text) <= 10 Then
+            txtXScaleSec.Text = 10
         End If
     End Sub
 

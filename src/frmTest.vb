@@ -10,6 +10,10 @@ Private Sub frmTest_Paint(ByVal sender As Object, ByVal e As System.Windows.Form
     canvas.CustomLeft = 0
     led.DrawLedDisplay("8.0")
     e.Graphics.DrawImage(led.Mybmp, 0, 0)
+    led.MyGraphic.Dispose()
+    led.Mybmp.Dispose()
+    canvas.MyGraphic.Dispose()
+    canvas.Mybmp.Dispose()
 End Sub
 
 Private Sub frmTest_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

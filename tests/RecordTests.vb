@@ -138,6 +138,8 @@ Public Class RecordTests
 
                     ui.Main.StopToolStripButton.PerformClick()
                     Assert.False(dut.IsOpen)
+                    Assert.True(dut.Connect())
+                    dut.Disconnect()
                     Assert.True(ui.Main.RunToolStripButton.Enabled And Not ui.Main.StopToolStripButton.Enabled)
                     ui.BoxAnswers.Enqueue("No")
                     ui.Main.RunToolStripButton.PerformClick()

@@ -86,9 +86,11 @@ Public Class RuleTests
         Dim shows = {"    ", "----", "  OL. ", "OFF", "", "Err", "Pass", "Fail", "Open", "Srt"}
         Assert.Equal(shows, Enumerable.Range(1, 10).Select(Function(code) Decoded(Frame(priShow:=code)).Primary_Contents).ToArray())
         Assert.Equal("Pass", Decoded(Frame(secShow:=7)).Secondary_Contents)
-        Dim ol = Decoded(Frame(priShow:=3 Or &H40 Or &H80))
-        Assert.True(ol.Primary_Show_OL And ol.Secondary_Show_OL)
-        Assert.Equal(20000, ol.Primary_Display_Count)
+        ' The secondary display's flags are its own, in offset 14.
+        Dim ol = Decoded(Frame(priShow:=3 Or &H40 Or &H80, secShow:=&H20))
+        Assert.True(ol.Primary_Show_OL And ol.Secondary_Show_Dash)
+        Assert.False(ol.Primary_Show_Dash Or ol.Secondary_Show_OL)
+        Assert.Equal({20000, 2000}, {ol.Primary_Display_Count, ol.Secondary_Display_Count})
     End Sub
 
     <Fact>
@@ -118,6 +120,26 @@ Public Class RuleTests
         Assert.False(dut.Decoding(New Byte() {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17, 18}, 0))
         Dim short16 = Frame().Take(14).Concat({CByte(&HD), CByte(&HA)}).ToArray()
         Assert.False(dut.Decoding(short16, 0))
+    End Sub
+
+    <Fact>
+    Public Sub TheLedDisplayShowsAReadingWithACommaAsItsDecimalPoint()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim lit = Function(text As String)
+                      Dim led As New LCR.LedDisplay(130, 50, Color.Black)
+                      led.LedColor = Color.White
+                      led.DrawLedDisplay(text)
+                      Return Enumerable.Range(0, 130).Select(Function(x) Enumerable.Range(0, 50).Count(Function(y) led.Mybmp.GetPixel(x, y).R > 0)).ToArray()
+                  End Function
+        Dim dot = lit("4.700")
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Dim comma = Decoded(Frame(pri:=4700, priDec:=3)).Primary_Contents
+            Assert.Equal("4,700", comma)
+            Assert.Equal(dot, lit(comma))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>

@@ -258,13 +258,23 @@ Public Class WindowTests
                 Assert.Equal({20.0, 70.0, 90.0}, {ui.Forms.frmGraphic.ChartWidth, c.Grid_X_Start, c.Grid_X_Stop})
 
                 Dim shown As String() = Nothing
+                Dim sec As String = Nothing
                 opts = Sub(o)
+                           ' 1 min 0 s, then the minutes made 0: the span goes back to 10 s.
+                           o.txtXScaleMin.Text = "1"
+                           o.txtXScaleSec.Text = "0"
+                           o.OptionalTabControl.SelectedTab = o.GraphicTabPage
+                           o.txtXScaleMin.Focus()
+                           o.txtXScaleMin.Text = "0"
+                           o.btnOK.Focus()
+                           sec = o.txtXScaleSec.Text
                            o.btnDefault.PerformClick()
                            shown = {o.radXScaleTime.Checked.ToString(), o.txtYScaleStart.Text, o.chkCDate.Checked.ToString(), o.lblColorBackground.BackColor.Name}
                            o.btnCancel.PerformClick()
                        End Sub
                 ui.Main.OptionsToolStripMenuItem.PerformClick()
                 Assert.Equal({"True", "45", "True", "White"}, shown)
+                Assert.Equal("10", sec)
                 Assert.Empty(ui.Boxes)
             End Sub)
     End Sub
