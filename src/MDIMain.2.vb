@@ -205,7 +205,6 @@ Partial Public Class MDIMain
                         End If
                         ColumnCount += 1
                     Loop
-                    sr.Close()
                 Catch ex As Exception
                     ' A failure here ends the read, but the Finally block still trims the array
                     ' and refreshes the chart.
