@@ -278,12 +278,12 @@ Partial Public Class MDIMain
 
                     MyChart.Trace3(DPIndex).PDateTime = AddOneRecordDatetime
                     MyChart.Trace3(DPIndex).PIndex = GRIndex
-                    ' Here only LogTime plots seconds since the first record; Datetime and other
-                    ' modes plot the row number.
+                    ' Datetime plots seconds since the first record; other modes plot the row
+                    ' number.
                     Select Case optXScaleMode
-                        Case MyCanvasII.ScaleMode.LogTime
-                            MyChart.Trace3(DPIndex).x = DateDiff(DateInterval.Second, TStartDateTime, AddOneRecordDatetime)
                         Case MyCanvasII.ScaleMode.Datetime
+                            MyChart.Trace3(DPIndex).x = DateDiff(DateInterval.Second, TStartDateTime, AddOneRecordDatetime)
+                        Case MyCanvasII.ScaleMode.Normal
                             MyChart.Trace3(DPIndex).x = GRIndex
                         Case Else
                             MyChart.Trace3(DPIndex).x = GRIndex

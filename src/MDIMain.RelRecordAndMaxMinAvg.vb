@@ -127,10 +127,10 @@ Partial Public Class MDIMain
                     MyChart.Trace3(DPIndex).PIndex = GRIndex
 
                     Select Case optXScaleMode
-                        ' Indexb plots elapsed seconds since the first record. Every other mode
+                        ' Datetime plots elapsed seconds since the first record. Every other mode
                         ' plots the 1-based row number.
-                        Case MyCanvasII.ScaleMode.Indexb : MyChart.Trace3(DPIndex).x = DateDiff(DateInterval.Second, TStartDateTime, AddOneRecordDatetime)
-                        Case MyCanvasII.ScaleMode.Indexs : MyChart.Trace3(DPIndex).x = GRIndex
+                        Case MyCanvasII.ScaleMode.Datetime : MyChart.Trace3(DPIndex).x = DateDiff(DateInterval.Second, TStartDateTime, AddOneRecordDatetime)
+                        Case MyCanvasII.ScaleMode.Normal : MyChart.Trace3(DPIndex).x = GRIndex
                         Case Else : MyChart.Trace3(DPIndex).x = GRIndex
                     End Select
                     TTimeSpan = MyChart.Trace3(DPIndex).x

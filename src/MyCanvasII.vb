@@ -10,9 +10,6 @@ Public Class MyCanvasII
     Public Enum ScaleMode
         Normal = 0
         Datetime = 1
-        LogTime = Datetime
-        Indexb = Datetime
-        Indexs = Normal
     End Enum
     '------------------------------------------------------------------------------------------------------
     Private CWidth As Double
