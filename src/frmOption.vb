@@ -69,7 +69,7 @@ Public Class frmOption
     ''' The browser starts at the typed folder only if that folder exists. Cancelling leaves the
     ''' text box unchanged.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWorkingFolder.Click
+    Private Sub btnWorkingFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWorkingFolder.Click
 
         If My.Computer.FileSystem.DirectoryExists(txtWorkingFolder.Text) Then
             FolderBrowserDialog1.SelectedPath = txtWorkingFolder.Text
@@ -307,7 +307,7 @@ Public Class frmOption
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkYScaleAuto.CheckedChanged
+    Private Sub chkYScaleAuto_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkYScaleAuto.CheckedChanged
 
     End Sub
 
