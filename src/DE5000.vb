@@ -251,8 +251,8 @@ Public Class DE5000
     Public Function Decoding(ByVal RawData() As Byte, ByRef OverflowByteCount As Integer) As Boolean
         Dim StartIndex As Integer
         Dim ByteS0Index As Integer
-        Dim ByteE0Index As Integer = -1
-        Dim ByteE1Index As Integer = -1
+        Dim LastEndIndex As Integer = -1
+        Dim LastStartIndex As Integer = -1
         Dim AvailableByte_2Byte(1) As Byte
         Dim i As Integer
         Dim TbyteIndex As Integer
@@ -287,25 +287,25 @@ Public Class DE5000
                 If i > 0 Then
                     If RawData(i - 1) = ByteEnd1 Then
                         'Food With full packet before BadFood
-                        ByteE1Index = i
+                        LastStartIndex = i
                     End If
                 Else
                     'Food With start and end 
-                    ByteE1Index = i
+                    LastStartIndex = i
                 End If
             End If
-            ' ByteE0Index is the index of the LF, not the CR. StartIndex moves only when the last
+            ' LastEndIndex is the index of the LF, not the CR. StartIndex moves only when the last
             ' start seen comes before this terminator.
             If RawData(i) = ByteEnd0 And RawData(i + 1) = ByteEnd1 Then
-                ByteE0Index = i + 1
-                If ByteE1Index < ByteE0Index Then
-                    StartIndex = ByteE1Index
+                LastEndIndex = i + 1
+                If LastStartIndex < LastEndIndex Then
+                    StartIndex = LastStartIndex
                 End If
             End If
         Next
 
         ' Neither a start pair nor a CR LF was seen.
-        If ByteE1Index < 0 And ByteE0Index < 0 Then
+        If LastStartIndex < 0 And LastEndIndex < 0 Then
             Return False
         End If
 
@@ -314,9 +314,9 @@ Public Class DE5000
         ' 1 = 17, so it is accepted. A terminator seen before any start leaves StartIndex at -1,
         ' and this check then rejects it. When the check fails the function ends without a Return
         ' and so yields False.
-        If ByteE0Index >= (ByteLength - 3) And (ByteE0Index - StartIndex + 1) = (ByteLength - 2) Then
+        If LastEndIndex >= (ByteLength - 3) And (LastEndIndex - StartIndex + 1) = (ByteLength - 2) Then
 
-            For TbyteIndex = StartIndex To ByteE0Index
+            For TbyteIndex = StartIndex To LastEndIndex
                 AvailableByte(TbyteIndex - StartIndex) = RawData(TbyteIndex)
                 TreatBitStatus(AvailableByte(TbyteIndex - StartIndex), TbyteIndex - StartIndex)
             Next

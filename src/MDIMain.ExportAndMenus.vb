@@ -260,7 +260,7 @@ Partial Public Class MDIMain
     Private Sub TimerRun_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRun.Tick
         ' A tick that arrives while a cycle is still running is skipped, not queued.
         If TestSingleBusy = False Then
-            TestSingleCyle()
+            TestSingleCycle()
         End If
     End Sub
 End Class

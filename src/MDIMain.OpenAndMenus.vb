@@ -12,7 +12,7 @@ Partial Public Class MDIMain
     Private Sub OpenFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenToolStripButton.Click, OpenToolStripMenuItem.Click
         Dim strFile As String
         Dim FieldCount As Integer
-        Dim ColumnCount As Integer = 0
+        Dim LineIndex As Integer = 0
         Dim RecCount As Long = 0
         Dim CData As Double
         Dim strLine As String
@@ -82,7 +82,7 @@ Partial Public Class MDIMain
                         '-----------------------------------
                         '         Create Column Header
                         '-----------------------------------
-                        If ColumnCount = 0 Then
+                        If LineIndex = 0 Then
                             ' The first line is the header. Field 9 is read right below, so fewer
                             ' than 9 fields ends the read and nothing past the header is loaded.
                             FieldCount = UBound(strData) + 1
@@ -107,9 +107,9 @@ Partial Public Class MDIMain
                             ' 100 rows, which TIndex then fills in order.
                             frmGrid.DataGridView1.Rows.Add(MyChart.Trace3.Length - 1)
                         Else
-                            ' ColumnCount counts the lines read, so 1 marks the first data line.
+                            ' LineIndex counts the lines read, so 1 marks the first data line.
                             ' Both indexes restart there.
-                            If ColumnCount = 1 Then
+                            If LineIndex = 1 Then
                                 'initialize global value in the beginning of first detected data line
                                 TIndex = 0
                                 DPIndex = 0
@@ -203,7 +203,7 @@ Partial Public Class MDIMain
                             ' parse still takes its grid row.
                             TIndex += 1
                         End If
-                        ColumnCount += 1
+                        LineIndex += 1
                     Loop
                 Catch ex As Exception
                     ' A failure here ends the read, but the Finally block still trims the array

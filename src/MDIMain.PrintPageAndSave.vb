@@ -247,13 +247,13 @@ Partial Public Class MDIMain
         PrintGraphicToolStripMenuItem.Checked = True
         PrintDataToolStripMenuItem.Checked = False
 
-        Printting()
+        PrintWithDialog()
     End Sub
     Private Sub PrintDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintDataToolStripMenuItem.Click
         PrintDataToolStripMenuItem.Checked = True
         PrintGraphicToolStripMenuItem.Checked = False
 
-        Printting()
+        PrintWithDialog()
 
     End Sub
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click

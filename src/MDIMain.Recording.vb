@@ -333,7 +333,7 @@ Partial Public Class MDIMain
         frmMonitor.btnTrigger.Enabled = False
     End Sub
 
-    Private Sub TestSingleCyle()
+    Private Sub TestSingleCycle()
         ' Cleared in Finally, so the flag drops even when the cycle throws.
         TestSingleBusy = True
         Dim sTime As Long

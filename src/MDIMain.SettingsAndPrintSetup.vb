@@ -163,12 +163,12 @@ Partial Public Class MDIMain
 
 #Region "FileMenu"
     Private Sub PrintToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripButton.Click
-        Printting()
+        PrintWithDialog()
     End Sub
 #End Region
 
 #Region "Print"
-    Private Sub Printting()
+    Private Sub PrintWithDialog()
         ' Open the PrintDialog and specify the document being printed.
         PrintDialog1.Document = Me.PrintDocument1
         ' Enables the Current Page choice in the dialog.

@@ -6,7 +6,7 @@ Public Class frmMonitor
     Public WFactor As Double
     Public HFactor As Double
     ' Mono draws no cell text in rows less than 18 px high with its default font.
-    Dim DefaultRowHight As Integer = 18
+    Dim DefaultRowHeight As Integer = 18
     Private Sub frmMonitor_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         MDIMain.WMonitorToolStripMenuItem.Checked = True
     End Sub
@@ -132,9 +132,9 @@ Public Class frmMonitor
         ' MRowReading, MRowQ, MRowD, MRowTheta and MRowZ must each fall in 0 to 4.
         DataGridView1.RowCount = 5
         ' This overrides the designer's header height of 20 and row template of 24.
-        DataGridView1.ColumnHeadersHeight = DefaultRowHight
+        DataGridView1.ColumnHeadersHeight = DefaultRowHeight
         For k As Integer = 0 To DataGridView1.Rows.Count - 1
-            DataGridView1.Rows(k).Height = DefaultRowHight
+            DataGridView1.Rows(k).Height = DefaultRowHeight
         Next
         With DataGridView1
             .Rows(MRowReading).Cells("ColRowName").Value = " Reading"
@@ -154,13 +154,13 @@ Public Class frmMonitor
     End Sub
 
 
-    Sub DisplayStatusON(ByVal ONFF As Boolean)
+    Sub DisplayStatusON(ByVal OnOff As Boolean)
         '顯示開--所有字眼之顯示狀態
         For Each ctrl As Control In Panel1.Controls
             ' Matches names case-insensitively on the first six characters. Only labels named
             ' lblPri or lblSec are toggled, so renaming one drops it from the on/off set.
             If LCase(Mid(ctrl.Name, 1, 6)) = "lblpri" Or LCase(Mid(ctrl.Name, 1, 6)) = "lblsec" Then
-                ctrl.Visible = ONFF
+                ctrl.Visible = OnOff
             End If
 
         Next
@@ -228,11 +228,11 @@ Public Class frmMonitor
                         ctrl2.Font = New Font(.Controls(ctrl2.Name).Font.Name, .Controls(ctrl2.Name).Font.Size * Math.Min(WFactor, HFactor))
                         If TypeOf (ctrl2) Is DataGridView Then
                             With CType(ctrl2, DataGridView)
-                                ' DefaultRowHight is scaled here instead of the grid's current
+                                ' DefaultRowHeight is scaled here instead of the grid's current
                                 ' heights, so repeated resizes don't compound.
-                                .ColumnHeadersHeight = DefaultRowHight * HFactor
+                                .ColumnHeadersHeight = DefaultRowHeight * HFactor
                                 For k As Integer = 0 To .Rows.Count - 1
-                                    .Rows(k).Height = DefaultRowHight * HFactor
+                                    .Rows(k).Height = DefaultRowHeight * HFactor
                                 Next
                             End With
                         End If

@@ -88,11 +88,11 @@ Public Class frmOption
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim i As Long
         Dim tend As Double
-        Dim tryScaleX As MyCanvasII.ScaleMode
+        Dim oldXScaleMode As MyCanvasII.ScaleMode
 
         ' The mode is kept before the Try changes it, so the later comparison can tell whether the
         ' trace needs rebuilding.
-        tryScaleX = optXScaleMode
+        oldXScaleMode = optXScaleMode
         Try
             OptWorkingFolder = txtWorkingFolder.Text
             My.Settings("OptWorkingFolder") = txtWorkingFolder.Text
@@ -127,7 +127,7 @@ Public Class frmOption
             ' at 10:00:00 and 10:01:30 give 0 and 90. In index mode each x is its record index.
             ' The first point is the time baseline, so the trace order matters. TTimeSpan follows
             ' to the last x, where the chart's last width ends.
-            If tryScaleX <> optXScaleMode Then
+            If oldXScaleMode <> optXScaleMode Then
                 If Not MyChart.Trace3 Is Nothing Then
                     If optXScaleMode = MyCanvasII.ScaleMode.Datetime Then
                         ' UBound of an empty array is -1, so an empty trace skips the loop.
