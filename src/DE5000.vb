@@ -66,12 +66,8 @@ Public Class DE5000
         ' the port is already open, it does nothing. Returns True when the port is connected.
         Dim IsRePort As Boolean
         Dim i As Integer
-        Dim TEx, Tmsg As String
-        TEx = ""
-        Tmsg = ""
         i = 0
         IsRePort = False
-        Dim TDCount As String = ""
 
         Do
             IsRePort = False
@@ -250,7 +246,6 @@ Public Class DE5000
     ''' </summary>
     Public Function Decoding(ByVal RawData() As Byte, ByRef OverflowByteCount As Integer) As Boolean
         Dim StartIndex As Integer
-        Dim ByteS0Index As Integer
         Dim LastEndIndex As Integer = -1
         Dim LastStartIndex As Integer = -1
         Dim AvailableByte_2Byte(1) As Byte
@@ -260,14 +255,11 @@ Public Class DE5000
         Dim TAfterPoint As String
         Dim TStr() As String
         Dim TstrUnit As String
-        Dim TstrTol As String
         Dim TstrRange As String
-        Dim avCount As Integer
         Dim TMode As String
         Dim TDecPoint As String
         Dim TUnit As String
         Dim TSignal As String
-        Dim TContents As String
 
 
         ' Without this check, UBound on Nothing would throw.
@@ -279,8 +271,7 @@ Public Class DE5000
         ' The scan runs to the end of the buffer, so when RawData holds several frames the last
         ' complete one is decoded. A trailing start with no CR LF after it does not move
         ' StartIndex.
-        ByteS0Index = 0
-        For i = ByteS0Index To UBound(RawData) - 1
+        For i = 0 To UBound(RawData) - 1
             ' A 0x00 0x0D pair counts as a frame start only at index 0 or right after an LF. This
             ' keeps the same pair inside the data bytes from being taken as a start.
             If RawData(i) = ByteStart And RawData(i + 1) = ByteEnd0 Then

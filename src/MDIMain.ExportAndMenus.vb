@@ -14,11 +14,10 @@ Partial Public Class MDIMain
         Dim Rdx As Integer
         Dim Tmp As String
         Dim ReadingCol As Integer
-        Dim FilenameStr As String
+        Dim HeaderStr As String
         Dim SaveFileDialog As New SaveFileDialog
         Dim VersionNo As Double
 
-        FilenameStr = ""
         Try
             xlApp = New Microsoft.Office.Interop.Excel.Application
         Catch ex As Exception
@@ -46,17 +45,16 @@ Partial Public Class MDIMain
             Try
                 If frmGrid.DataGridView1.RowCount > 1 Then
                     For I = 0 To frmGrid.DataGridView1.Columns.Count - 1
-                        FilenameStr = frmGrid.DataGridView1.Columns(I).HeaderText
-                        xlSheet.Range("A1").Cells(1, I + 1) = FilenameStr
+                        HeaderStr = frmGrid.DataGridView1.Columns(I).HeaderText
+                        xlSheet.Range("A1").Cells(1, I + 1) = HeaderStr
 
-                        If UCase(Trim(FilenameStr)) = "READING" Then
+                        If UCase(Trim(HeaderStr)) = "READING" Then
                             ReadingCol = I + 1
                         End If
                     Next I
                     ' The last grid row is never exported. This matches the RowCount > 1 check
                     ' above, so a grid holding only one row counts as having no data.
                     For Rdx = 0 To frmGrid.DataGridView1.RowCount - 2
-                        FilenameStr = ""
                         For I = 0 To frmGrid.DataGridView1.Columns.Count - 1
                             Tmp = Convert.ToString(frmGrid.DataGridView1.Rows.Item(Rdx).Cells(I).Value)
                             ' Commas are stripped from every value, so 1,234.5 is written as

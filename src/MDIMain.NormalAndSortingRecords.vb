@@ -4,7 +4,6 @@ Partial Public Class MDIMain
     Public Function AddOneRecord_NormalMode(Optional AutoScroll As Boolean = True) As Boolean
         Dim dtmLast As Date
         Dim TempSU As Double
-        Dim TempValue_1 As Double
 
         TempSU = 1
         AddOneRecord_NormalMode = False
@@ -143,10 +142,8 @@ Partial Public Class MDIMain
 
                 ' Limits are rescaled from the standard's multiple to the current reading's. For
                 ' example, multiples 1000 and 1 turn a limit of 4.7 into 4700.
-                TempValue_1 = (DUTUSLValue * DUTStdValue.ReadingMultiple / LogCurrentReading.ReadingMultiple)
-                My.Forms.frmGrid.DataGridView1.Rows(TIndex).Cells("USL").Value = Format(TempValue_1, FormatStyleValue)
-                TempValue_1 = (DUTLSLValue * DUTStdValue.ReadingMultiple / LogCurrentReading.ReadingMultiple)
-                My.Forms.frmGrid.DataGridView1.Rows(TIndex).Cells("LSL").Value = Format(TempValue_1, FormatStyleValue)
+                My.Forms.frmGrid.DataGridView1.Rows(TIndex).Cells("USL").Value = Format(DUTUSLValue * DUTStdValue.ReadingMultiple / LogCurrentReading.ReadingMultiple, FormatStyleValue)
+                My.Forms.frmGrid.DataGridView1.Rows(TIndex).Cells("LSL").Value = Format(DUTLSLValue * DUTStdValue.ReadingMultiple / LogCurrentReading.ReadingMultiple, FormatStyleValue)
 
                 If AutoScroll Then My.Forms.frmGrid.DataGridView1.FirstDisplayedScrollingRowIndex = TIndex
                 ' A new session, with DPIndex at 0, discards the previous trace before plotting.

@@ -27,9 +27,7 @@ Partial Public Class MDIMain
 
 
         If PrintGraphicToolStripMenuItem.Checked Then
-            Dim pageOrg As PageSettings
-            pageOrg = PrintDocument1.DefaultPageSettings
-            nWidth = pageOrg.Bounds.Size.Width
+            nWidth = PrintDocument1.DefaultPageSettings.Bounds.Size.Width
 
 
 
@@ -38,11 +36,7 @@ Partial Public Class MDIMain
             ' the page.
             nHeight = nWidth * heightpaper / widthpaper
 
-            Dim Mainrect As Rectangle
-            Mainrect = New Rectangle(0, 0, nWidth, nHeight)
-
-            Dim g As Graphics = e.Graphics
-            g.DrawImage(MyChart.Mybmp, Mainrect, 0, 0, widthpaper, heightpaper, GraphicsUnit.Pixel)
+            e.Graphics.DrawImage(MyChart.Mybmp, New Rectangle(0, 0, nWidth, nHeight), 0, 0, widthpaper, heightpaper, GraphicsUnit.Pixel)
         End If
 
 
@@ -189,7 +183,7 @@ Partial Public Class MDIMain
                                 Dim oImageSize As Size = CType(oCell.Value, Image).Size
                                 ' The image is centred at its own size, not scaled. An image
                                 ' larger than the cell spills past its border.
-                                e.Graphics.DrawImage(oCell.Value, New Rectangle(CType(oColumnLefts(nCount2) + CInt((oCellSize.Width - oImageSize.Width) / 2), Integer), nTop + CInt((oCellSize.Height - oImageSize.Height) / 2), CType(oCell.Value, Image).Width, CType(oCell.Value, Image).Height))
+                                e.Graphics.DrawImage(oCell.Value, New Rectangle(CType(oColumnLefts(nCount2) + CInt((oCellSize.Width - oImageSize.Width) / 2), Integer), nTop + CInt((oCellSize.Height - oImageSize.Height) / 2), oImageSize.Width, oImageSize.Height))
 
                             End If
                             e.Graphics.DrawRectangle(Pens.Black, New Rectangle(CType(oColumnLefts(nCount2), Integer), nTop, CType(oColumnWidths(nCount2), Integer), nHeadHeight))
@@ -276,10 +270,7 @@ Partial Public Class MDIMain
 
 
         If sfdSave.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Dim saveFileFullName As String
-            saveFileFullName = sfdSave.FileName
-
-            MyChart.Mybmp.Save(saveFileFullName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            MyChart.Mybmp.Save(sfdSave.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
 
         End If
     End Sub
@@ -297,12 +288,10 @@ Partial Public Class MDIMain
         End If
 
         If sfdSave.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Dim saveFileFullName As String
-            saveFileFullName = sfdSave.FileName
             Cursor = Cursors.WaitCursor
             ' The grid's last row is not exported, so a grid with a single row counts as empty.
             If frmGrid.DataGridView1.RowCount > 1 Then
-                Using sw As New StreamWriter(saveFileFullName, False)
+                Using sw As New StreamWriter(sfdSave.FileName, False)
 
                     'Write columns
                     For ii = 0 To frmGrid.DataGridView1.Columns.Count - 1

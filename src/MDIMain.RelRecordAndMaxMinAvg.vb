@@ -23,7 +23,6 @@ Partial Public Class MDIMain
     Public Function AddOneRecord_RelMode(Optional ByVal AutoScroll As Boolean = True) As Boolean
         Dim MultiBy As Double = 1
         Dim Result As Boolean = False
-        Dim actFunc As String
         Dim MyRow As DataGridViewRow
 
         Try
@@ -87,8 +86,7 @@ Partial Public Class MDIMain
                 frmGrid.DataGridView1.Rows(TIndex).Cells("Unit").Value = DUT.Primary_Unit
                 frmGrid.DataGridView1.Rows(TIndex).Cells("%").Value = DUT.Secondary_Reading_Value
 
-                actFunc = DUT.Primary_Unit
-                Select Case actFunc
+                Select Case DUT.Primary_Unit
                     Case "None" : MultiBy = 1
                     Case "OHM" : MultiBy = 1
                     Case "KOHM" : MultiBy = 1000
@@ -110,7 +108,6 @@ Partial Public Class MDIMain
                 ' This must run before TIndex is incremented, because ShowMaxMinAvg resets its
                 ' counters when TIndex is 0.
                 ShowMaxMinAvg(LogLastReading, LogCurrentReading) '計算Max/Min/Avg
-                MyRow = Nothing
 
                 If AutoScroll Then frmGrid.DataGridView1.FirstDisplayedScrollingRowIndex = TIndex
 
@@ -173,7 +170,6 @@ Partial Public Class MDIMain
         ' 3.
         Dim sD, sQ, sTheta, sZ As Double
         Dim sRdg As Double
-        Dim actFunc As String
 
         If TIndex = 0 Then
             RdgCount = 1
@@ -270,8 +266,7 @@ Partial Public Class MDIMain
             .Rows(MRowReading).Cells("ColMin").Value = Format(LogValue_Min / CRdg.ReadingMultiple, FormatStyleMonitorAVG)
             .Rows(MRowReading).Cells("ColAvg").Value = Format(LogValue_AVG / CRdg.ReadingMultiple, FormatStyleMonitorAVG)
 
-            actFunc = CRdg.ReadingUnit
-            frmMonitor.lblReadingUnit.Text = actFunc.Replace("OHM", "Ω")
+            frmMonitor.lblReadingUnit.Text = CRdg.ReadingUnit.Replace("OHM", "Ω")
 
             .Rows(MRowD).Cells("ColMax").Value = Format(LogD_Max, FormatStyleMonitorAVG)
             .Rows(MRowD).Cells("ColMin").Value = Format(LogD_Min, FormatStyleMonitorAVG)

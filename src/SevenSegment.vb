@@ -12,12 +12,12 @@ Public Structure SevenSegment
     ''' state it had before.
     ''' </summary>
     Public Sub SetSegmentState(ByVal sa As Byte, ByVal sb As Byte, ByVal sc As Byte, ByVal sd As Byte, ByVal se As Byte, ByVal sf As Byte, ByVal sg As Byte)
-        a = If(sa <> 0, True, False)
-        b = If(sb <> 0, True, False)
-        c = If(sc <> 0, True, False)
-        d = If(sd <> 0, True, False)
-        e = If(se <> 0, True, False)
-        f = If(sf <> 0, True, False)
-        g = If(sg <> 0, True, False)
+        a = sa <> 0
+        b = sb <> 0
+        c = sc <> 0
+        d = sd <> 0
+        e = se <> 0
+        f = sf <> 0
+        g = sg <> 0
     End Sub
 End Structure
