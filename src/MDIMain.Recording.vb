@@ -336,7 +336,6 @@ Partial Public Class MDIMain
     Private Sub TestSingleCycle()
         ' Cleared in Finally, so the flag drops even when the cycle throws.
         TestSingleBusy = True
-        Dim sTime As Long
         Dim delta As Long
         Dim sAutoTime As Long
         Try
@@ -347,7 +346,6 @@ Partial Public Class MDIMain
                     GetandDisplayData()
                 End If
 
-                sTime = timeGetTime - STimer
                 ' DateDiff counts whole second boundaries crossed since the last record.
                 delta = DateDiff(DateInterval.Second, AddOneRecordDatetime, Now)
                 ' The delay is in milliseconds and floored to whole seconds. For example, 2500
@@ -428,7 +426,6 @@ Partial Public Class MDIMain
         CheckForIllegalCrossThreadCalls = False
         Control.CheckForIllegalCrossThreadCalls = False
         Form.CheckForIllegalCrossThreadCalls = False
-        Dim sTime As Long
         Dim delta As Long
         Dim sAutoTime As Long
         If DUT.IsConnected Then
@@ -441,7 +438,6 @@ Partial Public Class MDIMain
                     GetandDisplayData()
                 End If
 
-                sTime = timeGetTime - STimer
                 delta = DateDiff(DateInterval.Second, AddOneRecordDatetime, Now)
                 sAutoTime = Int(DelayForTrigger / 1000)
 
@@ -506,21 +502,21 @@ Partial Public Class MDIMain
 
     Public Sub GetandDisplayData()
         Dim ov1 As Integer
-        Dim notimeout As Boolean
+        Dim readDone As Boolean
         If DUT.IsConnected = False Then
             Exit Sub
         End If
 
         LastGetDataTimer = timeGetTime()
 
-        ' inByteCount holds the last index of Inbytes (UBound), not a byte count.
+        ' inByteLastIndex follows the last index of Inbytes (UBound).
         Inbytes = Nothing
-        inByteCount = 0
+        inByteLastIndex = 0
         If Not IsNothing(OverBytes) Then
             ReDim Inbytes(UBound(OverBytes))
             OverBytes.CopyTo(Inbytes, 0)
             ' Carried-over bytes are placed first and count as already received.
-            inByteCount = UBound(Inbytes)
+            inByteLastIndex = UBound(Inbytes)
             OverBytes = Nothing
         End If
 
@@ -529,21 +525,21 @@ Partial Public Class MDIMain
 
             If ReadByteOK Then
                 If IsNothing(Inbytes) Then
-                    ReDim Preserve Inbytes(inByteCount + UBound(TempByte))
-                    TempByte.CopyTo(Inbytes, inByteCount)
+                    ReDim Preserve Inbytes(inByteLastIndex + UBound(TempByte))
+                    TempByte.CopyTo(Inbytes, inByteLastIndex)
                 Else
                     ' New bytes go just after the last index. For example, 10 held bytes (UBound
                     ' 9) plus 6 new (UBound 5) gives UBound 15, with the copy starting at 10.
-                    ReDim Preserve Inbytes(inByteCount + 1 + UBound(TempByte))
-                    TempByte.CopyTo(Inbytes, inByteCount + 1)
+                    ReDim Preserve Inbytes(inByteLastIndex + 1 + UBound(TempByte))
+                    TempByte.CopyTo(Inbytes, inByteLastIndex + 1)
                 End If
-                inByteCount = UBound(Inbytes)
+                inByteLastIndex = UBound(Inbytes)
             End If
             ' Reading stops when TimeOutTime has passed since STimer, when 17 or more bytes are
             ' held (last index at least 16), or on Stop or Pause. Until then it polls every 50 ms.
-            notimeout = timeGetTime - STimer >= TimeOutTime Or inByteCount >= 16 Or TestStop = True Or TestPause = True
-            If Not notimeout Then Delay(50)
-        Loop While notimeout = False
+            readDone = timeGetTime - STimer >= TimeOutTime Or inByteLastIndex >= 16 Or TestStop = True Or TestPause = True
+            If Not readDone Then Delay(50)
+        Loop While readDone = False
 
         ' Decoding happens only when the last read call succeeded. Carried-over bytes alone are
         ' not decoded.
@@ -556,7 +552,7 @@ Partial Public Class MDIMain
             If OCount > 0 Then
                 ReDim OverBytes(OCount - 1)
                 For ov1 = 0 To OCount - 1
-                    OverBytes(ov1) = Inbytes(inByteCount + 1 - OCount + ov1)
+                    OverBytes(ov1) = Inbytes(inByteLastIndex + 1 - OCount + ov1)
                 Next
             Else
                 ' With nothing left over, the next call starts from an empty buffer.

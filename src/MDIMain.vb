@@ -133,7 +133,7 @@ Partial Public Class MDIMain
     Private Inbytes() As Byte
     Private TempByte() As Byte
     Private OverBytes() As Byte
-    Private inByteCount As Integer
+    Private inByteLastIndex As Integer
     Private OCount As Integer
 
     Private STimer As Long

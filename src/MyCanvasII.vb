@@ -557,9 +557,9 @@ Public Class MyCanvasII
             '------------------------------------------------------------------
             'draw outline
             DrawRectangle(PenMainGrid, Grid_X_Start, Grid_Y_Stop, Grid_X_Stop - Grid_X_Start, Grid_Y_Stop - Grid_Y_Start)
-            Dim LableStr As String
+            Dim LabelStr As String
             Dim LabelSize As Size
-            Dim LableX As Double
+            Dim LabelX As Double
             Dim LabelY As Double
             ' set X value
             step_x = (Grid_X_Stop - Grid_X_Start) / Grid_X_Count_Main
@@ -568,64 +568,64 @@ Public Class MyCanvasII
                     Case Is = ScaleMode.Datetime
                         ' Datetime mode treats X as seconds after LabelTimeOffset, so X = 90 gives
                         ' 00:01:30 with the default offset. Labels wrap every 24 hours.
-                        LableStr = Format(DateAdd(DateInterval.Second, i, LabelTimeOffset), "HH:mm:ss")
+                        LabelStr = Format(DateAdd(DateInterval.Second, i, LabelTimeOffset), "HH:mm:ss")
                     Case Is = ScaleMode.Normal
-                        LableStr = Format(i, "0")
+                        LabelStr = Format(i, "0")
                     Case Else
-                        LableStr = Format(i, "0")
+                        LabelStr = Format(i, "0")
                 End Select
 
-                LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
+                LabelSize = TextRenderer.MeasureText(LabelStr, MainGridLabelFont)
                 ' Centres the label horizontally on its grid line.
-                LableX = -PixToCW(LabelSize.Width) / 2 + i
+                LabelX = -PixToCW(LabelSize.Width) / 2 + i
                 ' PixToCH is negative, so the label's top sits half its height below the bottom
                 ' edge.
                 LabelY = Grid_Y_Start + PixToCH(LabelSize.Height) / 2
-                DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
+                DrawString(LabelStr, MainGridLabelFont, BrushMainGridLabel, LabelX, LabelY)
             Next
             ' After the loop, i is one step past the last label. If accumulated Double steps
             ' stopped short of Grid_X_Stop, the end label is drawn here.
             If i - step_x < Grid_X_Stop Then
                 Select Case XScaleMode
                     Case Is = ScaleMode.Datetime
-                        LableStr = Format(DateAdd(DateInterval.Second, Grid_X_Stop, LabelTimeOffset), "HH:mm:ss")
+                        LabelStr = Format(DateAdd(DateInterval.Second, Grid_X_Stop, LabelTimeOffset), "HH:mm:ss")
                     Case Is = ScaleMode.Normal
-                        LableStr = Format(Grid_X_Stop, "0")
+                        LabelStr = Format(Grid_X_Stop, "0")
                     Case Else
-                        LableStr = Format(Grid_X_Stop, "0")
+                        LabelStr = Format(Grid_X_Stop, "0")
                 End Select
-                LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
-                LableX = -PixToCW(LabelSize.Width) / 2 + Grid_X_Stop
+                LabelSize = TextRenderer.MeasureText(LabelStr, MainGridLabelFont)
+                LabelX = -PixToCW(LabelSize.Width) / 2 + Grid_X_Stop
                 LabelY = Grid_Y_Start + PixToCH(LabelSize.Height) / 2
-                DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
+                DrawString(LabelStr, MainGridLabelFont, BrushMainGridLabel, LabelX, LabelY)
             End If
 
             'set Y value
             step_y = (Grid_Y_Stop - Grid_Y_Start) / Grid_Y_Count_Main
             For i = Grid_Y_Start To Grid_Y_Stop Step step_y
-                LableStr = Format(i, FormatStyle_Y)
-                LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
+                LabelStr = Format(i, FormatStyle_Y)
+                LabelSize = TextRenderer.MeasureText(LabelStr, MainGridLabelFont)
                 ' Right-aligned against the grid's left edge and vertically centred on the line.
-                LableX = Grid_X_Start - PixToCW(LabelSize.Width)
+                LabelX = Grid_X_Start - PixToCW(LabelSize.Width)
                 LabelY = -PixToCH(LabelSize.Height) / 2 + i
-                DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
+                DrawString(LabelStr, MainGridLabelFont, BrushMainGridLabel, LabelX, LabelY)
             Next
             ' Compares the formatted values as numbers, so a last label that already prints as
             ' Grid_Y_Stop is not drawn twice.
             If CDbl(Format(i - step_y, FormatStyle_Y)) < CDbl(Format(Grid_Y_Stop, FormatStyle_Y)) Then
-                LableStr = Format(Grid_Y_Stop, FormatStyle_Y)
-                LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
-                LableX = Grid_X_Start - PixToCW(LabelSize.Width)
+                LabelStr = Format(Grid_Y_Stop, FormatStyle_Y)
+                LabelSize = TextRenderer.MeasureText(LabelStr, MainGridLabelFont)
+                LabelX = Grid_X_Start - PixToCW(LabelSize.Width)
                 LabelY = -PixToCH(LabelSize.Height) / 2 + Grid_Y_Stop
-                DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
+                DrawString(LabelStr, MainGridLabelFont, BrushMainGridLabel, LabelX, LabelY)
             End If
             'unit
-            LableStr = YUnit
-            LabelSize = TextRenderer.MeasureText(LableStr, MainGridLabelFont)
-            LableX = -PixToCW(LabelSize.Width) / 2 + Grid_X_Start
+            LabelStr = YUnit
+            LabelSize = TextRenderer.MeasureText(LabelStr, MainGridLabelFont)
+            LabelX = -PixToCW(LabelSize.Width) / 2 + Grid_X_Start
             ' The unit sits 1.2 label heights above the top grid edge, centred on Grid_X_Start.
             LabelY = -PixToCH(LabelSize.Height) * 1.2 + Grid_Y_Stop
-            DrawString(LableStr, MainGridLabelFont, BrushMainGridLabel, LableX, LabelY)
+            DrawString(LabelStr, MainGridLabelFont, BrushMainGridLabel, LabelX, LabelY)
 
         Catch ex As Exception
             ' Any error skips the rest of the drawing and shows a message box.
@@ -638,14 +638,13 @@ Public Class MyCanvasII
     End Sub
     '==================================================================================================
     Public Function SecToTimeString(ByVal Sec As Double) As String
-        Dim Doub, Minu, Hour As Integer
+        Dim Minu, Hour As Integer
         ' Splits the seconds into hours, minutes and seconds and drops whole days. 3725 becomes
         ' 1:2:5 and then 01:02:05, and 90061 becomes 01:01:01.
         Dim Mins As Integer = Sec \ 60
         Dim Secs As Integer = CLng(Sec) Mod 60
         Hour = Mins \ 60
         Minu = Mins Mod 60
-        Doub = Hour \ 24
         Hour = Hour Mod 24
         SecToTimeString = Hour & ":" & Minu & ":" & Secs
         SecToTimeString = Format(CDate(SecToTimeString), "HH:mm:ss")
