@@ -59,7 +59,7 @@ Friend Module DE5000PubFun
     ''' <summary>
     ''' The monitor form is built when this module initialises, not when it is first shown.
     ''' </summary>
-    Public frmM As frmMonitor = New frmMonitor
+    Public frmMonitorLayout As frmMonitor = New frmMonitor
     Public optFieldIndex As Boolean
     Public optFieldDate As Boolean
     Public optFieldTime As Boolean

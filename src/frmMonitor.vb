@@ -183,7 +183,7 @@ Public Class frmMonitor
         PicSecndary.Invalidate()
     End Sub
     ''' <summary>
-    ''' Scales every control from frmM's layout, looked up by the same Name in the matching
+    ''' Scales every control from frmMonitorLayout, looked up by the same Name in the matching
     ''' container, so each child here needs a same-named twin there. oWidth and oHeight stay 0 until
     ''' Shown, so resizes during load are skipped by the over-100 check.
     ''' </summary>
@@ -198,14 +198,14 @@ Public Class frmMonitor
                 WFactor = Me.Width / oWidth
                 HFactor = Me.Height / oHeight
 
-                GroupBox1.Width = frmM.GroupBox1.Width * WFactor
-                GroupBox1.Height = frmM.GroupBox1.Height * HFactor
+                GroupBox1.Width = frmMonitorLayout.GroupBox1.Width * WFactor
+                GroupBox1.Height = frmMonitorLayout.GroupBox1.Height * HFactor
 
                 ' Y stays at -3 to match the designer position, so the group boxes never move
                 ' down.
-                GroupBox1.Location = New Point(frmM.GroupBox1.Location.X * WFactor, -3)
+                GroupBox1.Location = New Point(frmMonitorLayout.GroupBox1.Location.X * WFactor, -3)
                 For Each ctrl As Control In GroupBox1.Controls
-                    With frmM.GroupBox1
+                    With frmMonitorLayout.GroupBox1
                         ctrl.Width = .Controls(ctrl.Name).Width * WFactor
                         ctrl.Height = .Controls(ctrl.Name).Height * HFactor
                         ctrl.Location = New Point(.Controls(ctrl.Name).Location.X * WFactor, .Controls(ctrl.Name).Location.Y * HFactor)
@@ -217,11 +217,11 @@ Public Class frmMonitor
                 Next
 
 
-                GroupBox2.Width = frmM.GroupBox2.Width * WFactor
-                GroupBox2.Height = frmM.GroupBox2.Height * HFactor
-                GroupBox2.Location = New Point(frmM.GroupBox2.Location.X * WFactor, -3)
+                GroupBox2.Width = frmMonitorLayout.GroupBox2.Width * WFactor
+                GroupBox2.Height = frmMonitorLayout.GroupBox2.Height * HFactor
+                GroupBox2.Location = New Point(frmMonitorLayout.GroupBox2.Location.X * WFactor, -3)
                 For Each ctrl2 As Control In GroupBox2.Controls
-                    With frmM.GroupBox2
+                    With frmMonitorLayout.GroupBox2
                         ctrl2.Width = .Controls(ctrl2.Name).Width * WFactor
                         ctrl2.Height = .Controls(ctrl2.Name).Height * HFactor
                         ctrl2.Location = New Point(.Controls(ctrl2.Name).Location.X * WFactor, .Controls(ctrl2.Name).Location.Y * HFactor)
@@ -239,11 +239,11 @@ Public Class frmMonitor
                     End With
                 Next
 
-                Panel1.Width = frmM.Panel1.Width * WFactor
-                Panel1.Height = frmM.Panel1.Height * HFactor
-                Panel1.Location = New Point(frmM.Panel1.Location.X * WFactor, frmM.Panel1.Location.Y * HFactor)
+                Panel1.Width = frmMonitorLayout.Panel1.Width * WFactor
+                Panel1.Height = frmMonitorLayout.Panel1.Height * HFactor
+                Panel1.Location = New Point(frmMonitorLayout.Panel1.Location.X * WFactor, frmMonitorLayout.Panel1.Location.Y * HFactor)
                 For Each ctrl3 As Control In Panel1.Controls
-                    With frmM.Panel1
+                    With frmMonitorLayout.Panel1
                         ctrl3.Width = .Controls(ctrl3.Name).Width * WFactor
                         ctrl3.Height = .Controls(ctrl3.Name).Height * HFactor
                         ctrl3.Location = New Point(.Controls(ctrl3.Name).Location.X * WFactor, .Controls(ctrl3.Name).Location.Y * HFactor)

@@ -67,7 +67,7 @@ Public Class WindowTests
                 Assert.Equal(CInt(40 * (grid.Width - 150) / shownWidth), grid.DataGridView1.Columns("Index").Width)
                 mon.Size = New Size(CInt(mon.Width * 1.5), CInt(mon.Height * 1.5))
                 ui.Pump(100)
-                Assert.Equal(CInt(LCR.DE5000PubFun.frmM.GroupBox1.Width * mon.WFactor), mon.GroupBox1.Width)
+                Assert.Equal(CInt(LCR.DE5000PubFun.frmMonitorLayout.GroupBox1.Width * mon.WFactor), mon.GroupBox1.Width)
                 Assert.InRange(mon.WFactor, 1.4, 1.6)
                 Assert.Empty(ui.Boxes)
             End Sub)
